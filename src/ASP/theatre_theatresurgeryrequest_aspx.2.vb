@@ -168,9 +168,8 @@ Namespace ASP
         Private Function __BuildControl__control223() As HtmlGenericControl
             Dim div As New HtmlGenericControl("div")
             CType(div, IAttributeAccessor).SetAttribute("class", "NewButton")
-            ' display is declared twice, and the later display: none wins, so the print button
-            ' starts hidden despite inline-block.
-            CType(div, IAttributeAccessor).SetAttribute("style", "float: left; width: 70px; padding: 2px; display: inline-block;" & vbCrLf & "                                                color: Black; display: none;")
+            ' The print button starts hidden (display: none).
+            CType(div, IAttributeAccessor).SetAttribute("style", "float: left; width: 70px; padding: 2px;" & vbCrLf & "                                                color: Black; display: none;")
             div.ID = "divPrintBtn"
             ' ShowPrint receives the button element itself, not the repeater row.
             CType(div, IAttributeAccessor).SetAttribute("onclick", "ShowPrint(this);")
