@@ -33,3 +33,21 @@ Public Class PageTests
         Assert.StartsWith("/SignIn.ashx?ReturnUrl=", r.Headers.Location.OriginalString)
     End Sub
 End Class
+
+''' <summary>The page's static markup, read from its string resource.</summary>
+Public Class MarkupTests
+
+    <Fact>
+    Public Sub HoldsTheElementsAndLabelsOfItsStaticMarkup()
+        Dim page As New PageClient()
+        page.SignIn()
+        page.Open()
+        For Each id In {"imgApplyAll", "divMessage", "divSelect", "divSelectFoot", "tblSurgeryDetails", "DivRightCloseButton", "btConfirmYes", "btConfirmNo"}
+            Assert.Single(Text.RegularExpressions.Regex.Matches(page.Html, "\bid=""" & id & """"))
+        Next
+        For Each label In {"Patient ID", "IP #", "Patient Name", "Nursing Station", "Admission Reason", "Admission Date", "Request Date", "Bed No",
+                           "Room Type", "Request By", "Surgery Date", "Accommodation Type", "Surgery Type", "Surgery Name"}
+            Assert.Contains(">" & label & "<", Text.RegularExpressions.Regex.Replace(page.Html, ">\s+|\s+<", Function(m) m.Value.Trim()))
+        Next
+    End Sub
+End Class
