@@ -42,4 +42,18 @@ Public Module TestData
         Sql("INSERT INTO patient (pt_no, ptc_ptname, ptc_sex, ptd_dob, do_code) VALUES (@p0, @p1, @p2, @p3, @p4)", ptNo, name, sex, dob, doCode)
         Return ptNo
     End Function
+
+    ''' <summary>An admission of the patient now (not discharged), in a bed of its own.</summary>
+    Public Function Admission(ByVal ptNo As String, ByVal hoCode As String, ByVal doCode As String) As String
+        Dim bed = Key("B"), ipNo = Key("IP")
+        Sql("INSERT INTO bed VALUES (@p0, '12A', 'semi private', 'ward one', 'OU9')", bed)
+        Sql("INSERT INTO inpatient VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 'fracture', NULL)", ipNo, ptNo, hoCode, New Date(2026, 3, 4, 9, 30, 0), doCode, bed)
+        Return ipNo
+    End Function
+
+    Public Function Consultation(ByVal ptNo As String, ByVal hoCode As String, ByVal doCode As String) As String
+        Dim opnKey = Key("O")
+        Sql("INSERT INTO consultation VALUES (@p0, 1, @p1, @p2, @p3, now(), 'OP')", opnKey, ptNo, doCode, hoCode)
+        Return opnKey
+    End Function
 End Module
