@@ -103,6 +103,21 @@ Public Class PageClient
         Return HttpUtility.HtmlDecode(Regex.Replace(inner.Groups(1).Value, "<[^>]*>", "")).Trim()
     End Function
 
+    ''' <summary>The inner texts of the elements whose id starts with idStart, in page order.</summary>
+    Public Function Texts(ByVal idStart As String) As List(Of String)
+        Return Regex.Matches(Html, "<(span|label|div)\b[^>]*\bid=""" & Regex.Escape(idStart) & "[^""]*""[^>]*>([^<]*)<").Cast(Of Match)().Select(Function(m) HttpUtility.HtmlDecode(m.Groups(2).Value).Trim()).ToList()
+    End Function
+
+    ''' <summary>The values of the inputs whose name ends with nameEnd, in page order.</summary>
+    Public Function Values(ByVal nameEnd As String) As List(Of String)
+        Return Regex.Matches(Html, "<input\b[^>]*\bname=""[^""]*" & Regex.Escape(nameEnd) & """[^>]*>").Cast(Of Match)().Select(Function(m) If(Attr(m.Value, "value"), "")).ToList()
+    End Function
+
+    ''' <summary>The value of the selected option of each select whose name ends with nameEnd.</summary>
+    Public Function Selected(ByVal nameEnd As String) As List(Of String)
+        Return FormFields().Where(Function(kv) kv.Key.EndsWith(nameEnd) AndAlso Html.Contains("<select name=""" & kv.Key & """")).Select(Function(kv) kv.Value).ToList()
+    End Function
+
     Private Shared Function Attr(ByVal tag As String, ByVal name As String) As String
         Dim m = Regex.Match(tag, "\s" & name & "=""([^""]*)""", RegexOptions.IgnoreCase)
         Return If(m.Success, HttpUtility.HtmlDecode(m.Groups(1).Value), Nothing)
