@@ -22,7 +22,7 @@ Public Class ComposeTests
     Friend Shared Function AddSurgery(ByVal page As PageClient, ByVal code As String, ByVal name As String, Optional ByVal more As Dictionary(Of String, String) = Nothing) As String
         Dim fields As New Dictionary(Of String, String) From {{"RptAddSurgery_TxtSurgeryType", "General"}, {"RptAddSurgery_TxtSurgeryName", name},
             {Header & "hidSurgeryCode", code}, {Header & "hidSurgeryDuration", "45"}, {"TxtAnaesthesiaType", "General"}, {"hdnAnasthTypecode", ""},
-            {"TxtAnaesthesiologist", "Dr Anaes"}, {"hdnanasthCode", ""}}
+            {"TxtAnaesthesiologist", "Dr Anaes"}, {"hdnanasthCode", Doctor("Dr Anaes")}}
         If more IsNot Nothing Then
             For Each kv In more
                 fields(kv.Key) = kv.Value

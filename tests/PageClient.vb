@@ -39,7 +39,8 @@ Public Class PageClient
             If kv.Value Is Nothing Then fields.Remove(kv.Key) Else fields(kv.Key) = kv.Value
         Next
         fields("__EVENTTARGET") = eventTarget
-        Dim r = _client.PostAsync(PagePath & Query, New FormUrlEncodedContent(fields)).Result
+        Dim body = String.Join("&", fields.Select(Function(kv) HttpUtility.UrlEncode(kv.Key) & "=" & HttpUtility.UrlEncode(kv.Value)))
+        Dim r = _client.PostAsync(PagePath & Query, New StringContent(body, Text.Encoding.UTF8, "application/x-www-form-urlencoded")).Result
         Html = r.Content.ReadAsStringAsync().Result
         Assert.Equal(HttpStatusCode.OK, r.StatusCode)
         Return Html
