@@ -1,0 +1,77 @@
+Imports OpenQA.Selenium
+Imports OpenQA.Selenium.Chrome
+Imports OpenQA.Selenium.Support.UI
+
+''' <summary>
+''' The page in headless Chromium (Debian's chromium and chromedriver), used through its visible
+''' controls and its client script.
+''' </summary>
+Public Class BrowserTests
+
+    Private Shared Function StartBrowser() As ChromeDriver
+        Dim options As New ChromeOptions With {.BinaryLocation = "/usr/bin/chromium"}
+        options.AddArguments("--headless", "--no-sandbox", "--disable-gpu", "--disable-quic", "--no-first-run", "--disable-background-networking",
+                             "--disable-component-update", "--disable-sync", "--window-size=1400,1000", "--user-data-dir=" & IO.Path.Combine(IO.Path.GetTempPath(), Key("chromium")))
+        Dim service = ChromeDriverService.CreateDefaultService("/usr/bin", "chromedriver")
+        service.HideCommandPromptWindow = True
+        Return New ChromeDriver(service, options)
+    End Function
+
+    Private Shared Sub WaitFor(ByVal browser As IWebDriver, ByVal condition As Func(Of IWebDriver, Boolean))
+        Dim wait As New WebDriverWait(browser, TimeSpan.FromSeconds(20))
+        wait.IgnoreExceptionTypes(GetType(StaleElementReferenceException), GetType(NoSuchElementException), GetType(InvalidOperationException))
+        wait.Until(condition)
+    End Sub
+
+    Private Shared Function Message(ByVal browser As IWebDriver) As String
+        Return browser.FindElement(By.Id("divMessage")).GetAttribute("textContent")
+    End Function
+
+    <Fact>
+    Public Sub SearchAddPickDateSaveAndDeleteInTheBrowser()
+        Dim ptNo = Patient("rosa varghese", "F", Date.Today.AddYears(-45))
+        Admission(ptNo, "HO1", Doctor("Dr Nair"))
+        Using browser = StartBrowser()
+            browser.Navigate().GoToUrl(PageClient.BaseUrl & PageClient.PagePath)
+            browser.FindElement(By.Id("UserCode")).SendKeys("U7")
+            browser.FindElement(By.Id("OutletCode")).SendKeys("OU1")
+            browser.FindElement(By.Id("SignInButton")).Click()
+            WaitFor(browser, Function(b) b.FindElements(By.Id("txtpatientId")).Count = 1)
+
+            browser.FindElement(By.Id("txtpatientId")).SendKeys(ptNo.ToLower() & Keys.Enter)
+            WaitFor(browser, Function(b) b.FindElement(By.Id("Div_Patient_Name")).Text.StartsWith("Rosa Varghese"))
+
+            browser.FindElement(By.Id("chkFreeText")).Click()
+            browser.FindElement(By.Id("txtSurgeryText")).SendKeys("Appendectomy")
+            browser.FindElement(By.Id("RptAddSurgery_TxtSurgeryName")).SendKeys("Appendectomy" & Keys.Enter)
+            WaitFor(browser, Function(b) b.FindElement(By.Id("tblSurgeryDetails")).Text.Contains("Appendectomy"))
+
+            browser.FindElement(By.Id("txtSurDate")).Click()
+            WaitFor(browser, Function(b) b.FindElements(By.CssSelector(".xdsoft_datetimepicker .xdsoft_date:not(.xdsoft_disabled)")).Any(Function(d) d.Displayed))
+            browser.FindElements(By.CssSelector(".xdsoft_datetimepicker .xdsoft_date.xdsoft_today")).First(Function(d) d.Displayed).Click()
+            WaitFor(browser, Function(b)
+                                 b.FindElements(By.CssSelector(".xdsoft_datetimepicker .xdsoft_time")).Last(Function(t) t.Displayed).Click()
+                                 Return True
+                             End Function)
+            Dim picked = browser.FindElement(By.Id("txtSurDate")).GetAttribute("value")
+            Assert.Matches("^" & Date.Today.ToString("dd/MM/yyyy") & " \d\d:\d\d [AP]M$", picked)
+
+            browser.FindElement(By.Id("btnTempSave")).Click()
+            WaitFor(browser, Function(b) Message(b).Contains("Surgery request saved successfully"))
+            Assert.Equal(1L, CLng(Sql("SELECT count(*) FROM surgery_request WHERE pt_no = @p0 AND surgery_date IS NOT NULL", ptNo)))
+
+            browser.FindElement(By.Id("txtpatientId")).SendKeys(ptNo & Keys.Enter)
+            WaitFor(browser, Function(b) b.FindElement(By.Id("Div_Patient_Name")).Text.StartsWith("Rosa Varghese"))
+            WaitFor(browser, Function(b) b.FindElement(By.Id("divEarlierRequests")).Text.Contains("Appendectomy"))
+            browser.FindElement(By.CssSelector(".ui-dialog-titlebar-close")).Click()
+            browser.FindElement(By.Id("btnView")).Click()
+            WaitFor(browser, Function(b) b.FindElements(By.CssSelector("input[id*='ImgbtnDel']")).Count = 1)
+            browser.FindElement(By.CssSelector("input[id*='ImgbtnDel']")).Click()
+            WaitFor(browser, Function(b) b.FindElement(By.Id("btConfirmYes")).Displayed)
+            Assert.StartsWith("Are you sure to Delete Surgery Request No:", browser.FindElement(By.Id("divConfirmText")).Text)
+            browser.FindElement(By.Id("btConfirmYes")).Click()
+            WaitFor(browser, Function(b) Message(b).Contains("Surgery request deleted successfully"))
+            Assert.Equal(1L, CLng(Sql("SELECT count(*) FROM surgery_request WHERE pt_no = @p0 AND removed = 1", ptNo)))
+        End Using
+    End Sub
+End Class
