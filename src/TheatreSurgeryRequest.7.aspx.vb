@@ -26,8 +26,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                     SurgeryRequdto.WoundLevel = CType(RptAddSurgery.Items(i).FindControl("cmbWoundLevel"), DropDownList).SelectedValue
                     SurgeryRequdto.SurPaymentType = CType(RptAddSurgery.Items(i).FindControl("cmbPaymentType"), DropDownList).SelectedValue
                     SurgeryRequdto.SurDuration = Val(CType(RptAddSurgery.Items(i).FindControl("txtSurDuration"), HtmlControls.HtmlInputText).Value)
-                    SurgeryRequdto.OtherDiagnosis = CType(RptAddSurgery.Items(i).FindControl("txtOtherDiagnosis"), HtmlControls.HtmlTextArea).Value.Replace("'", "''")
-                    SurgeryRequdto.SurgeryFreeText = CType(RptAddSurgery.Items(i).FindControl("txtSurgeryFreeText"), HtmlControls.HtmlTextArea).Value.Replace("'", "''")
+                    SurgeryRequdto.OtherDiagnosis = CType(RptAddSurgery.Items(i).FindControl("txtOtherDiagnosis"), HtmlControls.HtmlTextArea).Value
+                    SurgeryRequdto.SurgeryFreeText = CType(RptAddSurgery.Items(i).FindControl("txtSurgeryFreeText"), HtmlControls.HtmlTextArea).Value
                     If CType(RptAddSurgery.Items(i).FindControl("chkReschedule"), HtmlControls.HtmlInputCheckBox).Checked = True Then
                         SurgeryRequdto.SurReschedule = "Y"
                     Else
@@ -38,7 +38,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                     Else
                         SurgeryRequdto.PrimarySurgery = "N"
                     End If
-                    SurgeryRequdto.PreOperativeInstruct = CType(RptAddSurgery.Items(i).FindControl("txtPreOperative"), HtmlControls.HtmlTextArea).Value.Replace("'", "''")
+                    SurgeryRequdto.PreOperativeInstruct = CType(RptAddSurgery.Items(i).FindControl("txtPreOperative"), HtmlControls.HtmlTextArea).Value
                     SurgeryRequdto.Remarks = CType(RptAddSurgery.Items(i).FindControl("txtremarks"), HtmlControls.HtmlTextArea).Value
                     SurgeryRequdto.IpNo = Div_IP_Number.InnerText.Trim.ToString
                     SurgeryRequdto.PatientNo = txtpatientId.Value.Trim.ToString

@@ -58,7 +58,8 @@ Public Class BrowserTests
 
             browser.FindElement(By.Id("btnTempSave")).Click()
             WaitFor(browser, Function(b) Message(b).Contains("Surgery request saved successfully"))
-            Assert.Equal(1L, CLng(Sql("SELECT count(*) FROM surgery_request WHERE pt_no = @p0 AND surgery_date IS NOT NULL", ptNo)))
+            Dim saved = CDate(Sql("SELECT surgery_date FROM surgery_request WHERE pt_no = @p0", ptNo))
+            Assert.Equal(picked, saved.ToString("dd/MM/yyyy hh:mm tt", Globalization.CultureInfo.InvariantCulture))
 
             browser.FindElement(By.Id("txtpatientId")).SendKeys(ptNo & Keys.Enter)
             WaitFor(browser, Function(b) b.FindElement(By.Id("Div_Patient_Name")).Text.StartsWith("Rosa Varghese"))

@@ -43,8 +43,9 @@ Public Class RequestTests
     Public Sub SavesANewRequestWithItsSurgeriesAndClearsThePage()
         Dim page = Composed()
         Dim ptNo = page.ValueOf("txtpatientId")
-        Assert.Contains("ShowError('Info','Surgery request saved successfully')", Save(page))
+        Assert.Contains("ShowError('Info','Surgery request saved successfully')", Save(page, New Dictionary(Of String, String) From {{"RptAddSurgery$ctl01$txtPreOperative", "Patient's consent"}}))
         Dim reqNo = Sql("SELECT sr_slno FROM surgery_request WHERE pt_no = @p0", ptNo)
+        Assert.Equal("Patient's consent", Sql("SELECT preop_instruct FROM surgery_request_line WHERE sr_slno = @p0 ORDER BY srl_slno LIMIT 1", reqNo))
         Assert.Equal(New Date(2026, 12, 20, 9, 30, 0), Sql("SELECT surgery_date FROM surgery_request WHERE sr_slno = @p0", reqNo))
         Assert.Equal(2L, Sql("SELECT count(*) FROM surgery_request_line WHERE sr_slno = @p0", reqNo))
         Assert.Equal("SR:CHEIFSURG,AN:NONE,EQ:", Sql("SELECT string_agg(x.src_type || ':' || x.src_resourcetype, ',' ORDER BY x.srr_slno) FROM surgery_request_resource x " &

@@ -61,7 +61,7 @@ function SetScroll() {
 
 // The date picker of the read-only surgery date, writing "dd/MM/yyyy hh:mm tt" as the server reads it.
 function DrawPicker() {
-    $('#txtSurDate').datetimepicker({ format: 'd/m/Y h:i A', formatTime: 'h:i A', formatDate: 'd/m/Y', step: 15 });
+    $('#txtSurDate').datetimepicker({ format: 'd/m/Y h:i A', formatTime: 'h:i A', formatDate: 'd/m/Y', step: 15, validateOnBlur: false });
 }
 
 // After a save, the surgery entry stays disabled until the next patient is picked.
@@ -122,8 +122,11 @@ $(document).on('click', '#btConfirmYes', function () { $('#divConfirm').hide(); 
 $(document).on('click', '#btConfirmNo', function () { $('#divConfirm').hide(); });
 $(document).on('click', '#CloseButton', function () { window.location.href = 'TheatreSchedule.aspx'; });
 $(document).on('click', '#optYesHead,#optNoHead,input[id*="rdoYes"],input[id*="rdoNo"]', AnticoagulantCheck);
-// The free-text box of the surgery entry is open while "Free Text" is ticked.
+// The free-text box of the surgery entry is open while "Free Text" is ticked, also after each postback.
 $(document).on('click', '#chkFreeText', function () { $('#txtSurgeryText').prop('disabled', !this.checked); });
+$(window).on('load', function () {
+    Sys.Application.add_load(function () { $('#txtSurgeryText').prop('disabled', !$('#chkFreeText').prop('checked')); });
+});
 // "OD" opens a surgery's details (surgeons, anaesthetists, diagnoses, equipment, other details); "OK" closes them.
 $(document).on('click', '.divOtherSurgery', function () { $(this).nextAll('.divOtherDet').first().show(); });
 $(document).on('click', '#btnODClose', function () { $(this).closest('.divOtherDet').hide(); });
