@@ -172,8 +172,7 @@ CREATE TABLE surgery_request_line (
     ss_code varchar(10) NOT NULL DEFAULT '',
     anticoag char(1) NOT NULL DEFAULT 'N',
     medicines varchar(500) NOT NULL DEFAULT '',
-    stop_days integer NOT NULL DEFAULT 0,
-    assess_status varchar(5) NOT NULL DEFAULT ''
+    stop_days integer NOT NULL DEFAULT 0
 );
 
 -- Surgeons (SR), anaesthetists (AN) and equipment (EQ) of a surgery line.

@@ -123,10 +123,9 @@ $(document).on('click', '#btConfirmNo', function () { $('#divConfirm').hide(); }
 $(document).on('click', '#CloseButton', function () { window.location.href = 'TheatreSchedule.aspx'; });
 $(document).on('click', '#optYesHead,#optNoHead,input[id*="rdoYes"],input[id*="rdoNo"]', AnticoagulantCheck);
 // The free-text box of the surgery entry is open while "Free Text" is ticked, also after each postback.
-$(document).on('click', '#chkFreeText', function () { $('#txtSurgeryText').prop('disabled', !this.checked); });
-$(window).on('load', function () {
-    Sys.Application.add_load(function () { $('#txtSurgeryText').prop('disabled', !$('#chkFreeText').prop('checked')); });
-});
+var FreeTextBox = function () { $('#txtSurgeryText').prop('disabled', !$('#chkFreeText').prop('checked')); };
+$(document).on('click', '#chkFreeText', FreeTextBox);
+$(window).on('load', function () { Sys.Application.add_load(FreeTextBox); });
 // "OD" opens a surgery's details (surgeons, anaesthetists, diagnoses, equipment, other details); "OK" closes them.
 $(document).on('click', '.divOtherSurgery', function () { $(this).nextAll('.divOtherDet').first().show(); });
 $(document).on('click', '#btnODClose', function () { $(this).closest('.divOtherDet').hide(); });
