@@ -90,7 +90,8 @@ CREATE TABLE surgery (
     src_desc varchar(200) NOT NULL,
     srt_code varchar(10) REFERENCES surgery_type,
     src_cptcode varchar(20) NOT NULL DEFAULT '',
-    src_aliasname varchar(200) NOT NULL DEFAULT ''
+    src_aliasname varchar(200) NOT NULL DEFAULT '',
+    srn_duration integer NOT NULL DEFAULT 0 -- standard duration in minutes, 0 when not known
 );
 
 CREATE TABLE anaesthesia_type (

@@ -27,17 +27,32 @@ Public Class BrowserTests
         Return browser.FindElement(By.Id("divMessage")).GetAttribute("textContent")
     End Function
 
+    ''' <summary>Opens the page through the sign-in stand-in, for the hospital.</summary>
+    Private Shared Sub SignIn(ByVal browser As IWebDriver, Optional ByVal hoCode As String = "HO1")
+        browser.Navigate().GoToUrl(PageClient.BaseUrl & PageClient.PagePath)
+        browser.FindElement(By.Id("UserCode")).SendKeys("U7")
+        browser.FindElement(By.Id("HoCode")).Clear()
+        browser.FindElement(By.Id("HoCode")).SendKeys(hoCode)
+        browser.FindElement(By.Id("OutletCode")).SendKeys("OU1")
+        browser.FindElement(By.Id("SignInButton")).Click()
+        WaitFor(browser, Function(b) b.FindElements(By.Id("txtpatientId")).Count = 1)
+    End Sub
+
+    ''' <summary>Types text in a look-up box and picks the name from the list it shows.</summary>
+    Private Shared Sub Pick(ByVal browser As IWebDriver, ByVal box As IWebElement, ByVal text As String, ByVal name As String)
+        box.SendKeys(text)
+        WaitFor(browser, Function(b)
+                             b.FindElements(By.CssSelector("ul.ui-autocomplete li")).First(Function(li) li.Displayed AndAlso li.Text = name).Click()
+                             Return True
+                         End Function)
+    End Sub
+
     <Fact>
     Public Sub SearchAddPickDateSaveAndDeleteInTheBrowser()
         Dim ptNo = Patient("rosa varghese", "F", Date.Today.AddYears(-45))
         Admission(ptNo, "HO1", Doctor("Dr Nair"))
         Using browser = StartBrowser()
-            browser.Navigate().GoToUrl(PageClient.BaseUrl & PageClient.PagePath)
-            browser.FindElement(By.Id("UserCode")).SendKeys("U7")
-            browser.FindElement(By.Id("OutletCode")).SendKeys("OU1")
-            browser.FindElement(By.Id("SignInButton")).Click()
-            WaitFor(browser, Function(b) b.FindElements(By.Id("txtpatientId")).Count = 1)
-
+            SignIn(browser)
             browser.FindElement(By.Id("txtpatientId")).SendKeys(ptNo.ToLower() & Keys.Enter)
             WaitFor(browser, Function(b) b.FindElement(By.Id("Div_Patient_Name")).Text.StartsWith("Rosa Varghese"))
 
@@ -73,6 +88,37 @@ Public Class BrowserTests
             browser.FindElement(By.Id("btConfirmYes")).Click()
             WaitFor(browser, Function(b) Message(b).Contains("Surgery request deleted successfully"))
             Assert.Equal(1L, CLng(Sql("SELECT count(*) FROM surgery_request WHERE pt_no = @p0 AND removed = 1", ptNo)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PicksASurgeryASurgeonAndAnEquipmentFromTheLookUps()
+        Dim ptNo = Patient("mary thomas", "F", Date.Today.AddYears(-50))
+        Admission(ptNo, "HO1", Doctor("Dr Nair"))
+        Dim code = Key("S"), surgery = Key("Hernia repair "), surgeon = Key("Dr Pick "), equipment = Key("Scope ")
+        Sql("INSERT INTO surgery (sr_code, src_desc, srn_duration) VALUES (@p0, @p1, 75)", code, surgery)
+        Doctor(surgeon)
+        Sql("INSERT INTO equipment VALUES (@p0, @p1)", Key("E"), equipment)
+        Using browser = StartBrowser()
+            SignIn(browser)
+            browser.FindElement(By.Id("txtpatientId")).SendKeys(ptNo & Keys.Enter)
+            WaitFor(browser, Function(b) b.FindElement(By.Id("Div_Patient_Name")).Text.StartsWith("Mary Thomas"))
+
+            Pick(browser, browser.FindElement(By.Id("RptAddSurgery_TxtSurgeryName")), surgery.Substring(7), surgery)
+            browser.FindElement(By.Id("RptAddSurgery_TxtSurgeryName")).SendKeys(Keys.Enter)
+            WaitFor(browser, Function(b) b.FindElements(By.CssSelector("input[id*='txtSurDuration']")).Count = 1)
+            Assert.Equal("75", browser.FindElement(By.CssSelector("input[id*='txtSurDuration']")).GetAttribute("value"))
+            Assert.Equal(code, browser.FindElement(By.CssSelector("input[id*='hidSurNameCode']")).GetAttribute("value"))
+
+            Dim details = Function(b As IWebDriver) b.FindElement(By.CssSelector(".divOtherDet")).GetAttribute("textContent")
+            browser.FindElement(By.CssSelector(".divOtherSurgery")).Click()
+            Pick(browser, browser.FindElement(By.CssSelector("input[id*='txtDSurName']")), surgeon.Substring(3), surgeon)
+            browser.FindElement(By.CssSelector("input[id*='btnaddSurgens']")).Click()
+            WaitFor(browser, Function(b) details(b).Contains(surgeon))
+            browser.FindElement(By.CssSelector(".divOtherSurgery")).Click()
+            Pick(browser, browser.FindElement(By.CssSelector("input[id*='txtEquipment']")), equipment.Substring(6), equipment)
+            WaitFor(browser, Function(b) details(b).Contains(equipment))
+            Assert.Contains(surgeon, details(browser))
         End Using
     End Sub
 End Class

@@ -129,3 +129,51 @@ $(window).on('load', function () { Sys.Application.add_load(FreeTextBox); });
 // "OD" opens a surgery's details (surgeons, anaesthetists, diagnoses, equipment, other details); "OK" closes them.
 $(document).on('click', '.divOtherSurgery', function () { $(this).nextAll('.divOtherDet').first().show(); });
 $(document).on('click', '#btnODClose', function () { $(this).closest('.divOtherDet').hide(); });
+
+// The look-ups of the hospital system's master data (/MasterSearch.ashx, a stand-in here) on a box
+// whose id holds the given part, also on the rows that postbacks rebuild. Picking a name writes it in
+// the box and the row's columns in the code fields, each named by the box's id with its part replaced;
+// typing again empties those codes, so a name that was not picked is refused by the page's checks.
+function Lookup(box, list, codes, picked, filter) {
+    var fields = function (input, each) {
+        $.each(codes, function (part, column) { each($('#' + input.id.replace(box, part)), column); });
+    };
+    $(document).on('focus', 'input[id*="' + box + '"]', function () {
+        var input = this;
+        if ($(input).data('ui-autocomplete')) return;
+        $(input).autocomplete({
+            source: function (request, response) {
+                $.getJSON('/MasterSearch.ashx', $.extend({ list: list, term: request.term }, filter && filter()), response);
+            },
+            select: function (e, ui) {
+                input.value = ui.item.label;
+                fields(input, function (field, column) { field.val(ui.item[column]); });
+                if (picked) picked(input, ui.item);
+                return false;
+            }
+        });
+    });
+    $(document).on('input', 'input[id*="' + box + '"]', function () {
+        fields(this, function (field) { field.val(''); });
+    });
+}
+Lookup('TxtSurgeryType', 'surgerytype', { ctl00_hidSurgeryTypeCode: 'code' });
+// Surgeries of the type picked, unless "All" is ticked or no type is picked; a pick also sets the type.
+Lookup('TxtSurgeryName', 'surgery', { ctl00_hidSurgeryCode: 'code', ctl00_hidSurgeryDuration: 'duration', ctl00_hidCptCode: 'cptcode', ctl00_hidAliasName: 'alias' },
+    function (input, item) {
+        $('#RptAddSurgery_TxtSurgeryType').val(item.typename);
+        $('#RptAddSurgery_ctl00_hidSurgeryTypeCode').val(item.typecode);
+    },
+    function () { return { type: $('#RptAddSurgery_chkAllSurgery').prop('checked') ? '' : $('#RptAddSurgery_ctl00_hidSurgeryTypeCode').val() }; });
+Lookup('TxtAnaesthesiaType', 'anaesthesiatype', { hdnAnasthTypecode: 'code' });
+Lookup('TxtAnaesthesiologist', 'doctor', { hdnanasthCode: 'code' });
+Lookup('txtReq_Docname', 'doctor', { hiddocode: 'code' });
+Lookup('TxtItemSurgeryName', 'surgery', { hidSurNameCode: 'code', hidSurTypeCode: 'typecode' });
+Lookup('txtDSurName', 'doctor', { hidSurDocCode: 'code' });
+Lookup('TxtDAnsName', 'doctor', { hidAnsDocCode: 'code' });
+Lookup('TxtAnsType', 'anaesthesiatype', { hidAnsTypeCode: 'code' });
+Lookup('txtDiagnosisName', 'diagnosis', { hidDiagnosisCode: 'code', hidMainDiagVersion: 'version' });
+// A picked equipment is added at once, by the row's hidden Add.
+Lookup('txtEquipment', 'equipment', { hdnEQCODE: 'code' }, function (input) {
+    $('#' + input.id.replace('txtEquipment', 'btnaddEquipment')).click();
+});
