@@ -121,4 +121,26 @@ Public Class BrowserTests
             Assert.Contains(surgeon, details(browser))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RegistersANewPatientFromTheNewButton()
+        Using browser = StartBrowser()
+            SignIn(browser, Hospital("Y", "N", "N", "Y", "Y", "N", "N"))
+            Dim page = browser.CurrentWindowHandle
+            browser.FindElement(By.Id("divNewPatient")).Click()
+            WaitFor(browser, Function(b) b.WindowHandles.Count = 2)
+            browser.SwitchTo().Window(browser.WindowHandles.First(Function(h) h <> page))
+            browser.FindElement(By.Id("Name")).SendKeys("anna joseph")
+            browser.FindElement(By.CssSelector("#Sex option[value='F']")).Click()
+            Dim dob = Date.Today.AddYears(-46)
+            CType(browser, IJavaScriptExecutor).ExecuteScript("document.getElementById('Dob').value = arguments[0];", dob.ToString("yyyy-MM-dd"))
+            browser.FindElement(By.Id("RegisterButton")).Click()
+            WaitFor(browser, Function(b) b.WindowHandles.Count = 1)
+            browser.SwitchTo().Window(page)
+            WaitFor(browser, Function(b) b.FindElement(By.Id("Div_Patient_Name")).Text.StartsWith("Anna Joseph"))
+            Assert.Contains("Female / 46Y", browser.FindElement(By.Id("Div_Patient_Name")).Text)
+            Dim ptNo = browser.FindElement(By.Id("txtpatientId")).GetAttribute("value")
+            Assert.Equal("anna joseph", Sql("SELECT ptc_ptname FROM patient WHERE pt_no = @p0 AND ptc_sex = 'F' AND ptd_dob = @p1", ptNo, dob))
+        End Using
+    End Sub
 End Class

@@ -111,6 +111,17 @@ function funPatientpopclose(ptNo, doCode, date) {
     });
 }
 
+// "New": the hospital system's patient registration (/PatientRegistration.ashx, a stand-in here), in a
+// window of its own; it hands the registered patient's number back through funPatientpopclose.
+function AddNewPatient() {
+    window.open('/PatientRegistration.ashx', 'PatientRegistration', 'width=520,height=360');
+}
+
+// Shows the page's element of that id (the surgery details that hdnODid names); nothing for no id.
+function funOpenBox(id) {
+    if (id) $('#' + id).show();
+}
+
 // The hidden server buttons that only script presses.
 $(document).on('click', '#btnTempSave', function () { $('#btSave').click(); return false; });
 $(document).on('keydown', '#txtpatientId', function (e) {
