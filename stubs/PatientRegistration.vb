@@ -32,9 +32,10 @@ Namespace Stubs
                 If(context.Request.HttpMethod = "POST", "<p id=""RegMessage"">Enter the name and the date of birth.</p>", "") &
                 "<form method=""post"" action=""/PatientRegistration.ashx"">" &
                 "<p>Name <input id=""Name"" name=""Name"" value=""" & HttpUtility.HtmlAttributeEncode(name) & """ /></p>" &
-                "<p>Sex <select id=""Sex"" name=""Sex""><option value=""M"">Male</option><option value=""F"">Female</option>" &
-                "<option value=""T"">Transgender</option><option value=""O"">Other</option></select></p>" &
-                "<p>Date of birth <input type=""date"" id=""Dob"" name=""Dob"" /></p>" &
+                ("<p>Sex <select id=""Sex"" name=""Sex""><option value=""M"">Male</option><option value=""F"">Female</option>" &
+                "<option value=""T"">Transgender</option><option value=""O"">Other</option></select></p>").Replace(
+                    "value=""" & context.Request.Form("Sex") & """>", "value=""" & context.Request.Form("Sex") & """ selected>") &
+                "<p>Date of birth <input type=""date"" id=""Dob"" name=""Dob"" value=""" & HttpUtility.HtmlAttributeEncode(context.Request.Form("Dob")) & """ /></p>" &
                 "<p><input type=""submit"" id=""RegisterButton"" value=""Register"" /></p></form></body></html>")
         End Sub
 
