@@ -133,9 +133,11 @@ Public Class RequestTests
 
     <Fact>
     Public Sub OpensAnEarlierRequestAndSavesItAgainAsAnUpdate()
-        Dim page = Composed()
+        Dim page = Composed(Hospital("N", "N", "N", "Y", "Y", "N", "Y"))
         Dim ptNo = page.ValueOf("txtpatientId")
-        Save(page)
+        Dim texts As New Dictionary(Of String, String) From {{"RptAddSurgery$ctl01$txtremarks", "Fasting &amp; consent"},
+            {"RptAddSurgery$ctl01$txtPreOperative", "Nil &lt; 6h"}, {"RptAddSurgery$ctl01$txtSigMedProbs", "Asthma &amp; COPD"}}
+        Save(page, texts)
         Dim reqNo = Sql("SELECT sr_slno FROM surgery_request WHERE pt_no = @p0", ptNo).ToString()
         ViewList(page, ptNo)
         page.ClickImage("RptItemDetails$ctl01$imgView")
@@ -144,6 +146,7 @@ Public Class RequestTests
         Assert.Equal("Dr Anaes", page.ValueOf("TxtAnaesthesiologist"))
         Assert.Equal(2, page.Texts("RptAddSurgery_ctl02_RptSurgens").Count + page.Texts("RptAddSurgery_ctl01_RptSurgens").Count)
         Assert.Equal({"C-Arm"}, page.Texts("RptAddSurgery_ctl01_rptEquipmentHead"))
+        Assert.Equal(texts.Values, texts.Keys.Select(Function(name) page.FormFields()(name)))
         Assert.Contains("ShowError('Info','Surgery request updated successfully')", Save(page, New Dictionary(Of String, String) From {{"RptAddSurgery$ctl02$txtremarks", "second look"}}))
         Assert.Equal(1L, Requests(ptNo))
         Assert.Equal("second look", Sql("SELECT max(remarks) FROM surgery_request_line WHERE sr_slno::text = @p0", reqNo))

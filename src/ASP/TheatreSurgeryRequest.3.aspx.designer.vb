@@ -501,7 +501,7 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         Dim __ctrl As System.Web.UI.DataBoundLiteralControl
         __ctrl = CType(sender, System.Web.UI.DataBoundLiteralControl)
         Dim Container As System.Web.UI.WebControls.RepeaterItem = CType(__ctrl.BindingContainer, System.Web.UI.WebControls.RepeaterItem)
-        __ctrl.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("Remarks")), "", Container.DataItem("Remarks")), System.Globalization.CultureInfo.CurrentCulture))
+        __ctrl.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(Convert.ToString(If(IsDBNull(Container.DataItem("Remarks")), "", Container.DataItem("Remarks")), System.Globalization.CultureInfo.CurrentCulture)))
     End Sub
 
     '''<summary>
@@ -897,7 +897,7 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         Dim __ctrl As System.Web.UI.DataBoundLiteralControl
         __ctrl = CType(sender, System.Web.UI.DataBoundLiteralControl)
         Dim Container As System.Web.UI.WebControls.RepeaterItem = CType(__ctrl.BindingContainer, System.Web.UI.WebControls.RepeaterItem)
-        __ctrl.SetDataBoundString(0, Convert.ToString(Container.DataItem("PreOperativeInstruct"), System.Globalization.CultureInfo.CurrentCulture))
+        __ctrl.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(Convert.ToString(Container.DataItem("PreOperativeInstruct"), System.Globalization.CultureInfo.CurrentCulture)))
     End Sub
 
     '''<summary>

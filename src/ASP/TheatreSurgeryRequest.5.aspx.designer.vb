@@ -251,7 +251,7 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         Dim Container As System.Web.UI.WebControls.RepeaterItem
         Dim target As System.Web.UI.DataBoundLiteralControl = CType(sender, System.Web.UI.DataBoundLiteralControl)
         Container = CType(target.BindingContainer, System.Web.UI.WebControls.RepeaterItem)
-        target.SetDataBoundString(0, System.Convert.ToString(If(IsDBNull(Container.DataItem("SignificantMedical")), "", Container.DataItem("SignificantMedical")), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(If(IsDBNull(Container.DataItem("SignificantMedical")), "", Container.DataItem("SignificantMedical")), System.Globalization.CultureInfo.CurrentCulture)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCodeAttribute()> _
