@@ -539,7 +539,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                     Else
                         _GenFx.RunScript(Me, "ShowError('Warning','Please add a doctor');", False)
-                        RptSrgn.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                        RptSrgn.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC")
                         RptSrgn.DataBind()
                         With RptSrgn
                             For i As Integer = 0 To RptSrgn.Items.Count - 1

@@ -95,6 +95,9 @@ Public Class ComposeTests
         Assert.Contains("ShowError('Warning','Doctor already exist');", page.Click(Row(0) & "btnaddSurgens", add))
         page.ClickImage(Row(0) & "RptSurgens$ctl02$ImgSDelete")
         Assert.Equal({"1"}, page.Values("hidSurItemSlno"))
+        Dim bare = PageWithPatient()
+        AddSurgery(bare, Surgery(), "Hip", New Dictionary(Of String, String) From {{"txtReq_Docname", ""}})
+        Assert.Contains("ShowError('Warning','Please add a doctor');", bare.Click(Row(0) & "btnaddSurgens", New Dictionary(Of String, String) From {{Row(0) & "hidSurDocCode", doc}}))
     End Sub
 
     <Fact>
