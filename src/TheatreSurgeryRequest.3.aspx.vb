@@ -520,15 +520,14 @@ Partial Class Theatre_TheatreSurgeryRequest
                         Dim _dtRows As DataTable = _DtSurgn.[Select]("", "ItemSlno ASC").CopyToDataTable()
 
                         _DtSurgn.AcceptChanges()
-                        RptSrgn.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                        RptSrgn.DataSource = _dtRows
 
                         RptSrgn.DataBind()
                         With RptSrgn
                             For i As Integer = 0 To RptSrgn.Items.Count - 1
-                                ' _DtSurgn.Rows(i) is in read order, while the repeater shows the
-                                ' sorted copy. The restored types match their rows only while read
-                                ' order equals ItemSlno order.
-                                DirectCast(.Items(i).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = _DtSurgn.Rows(i)("DSurType")
+                                ' The types are restored from the sorted copy that the repeater
+                                ' shows, so each stays with its doctor.
+                                DirectCast(.Items(i).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = _dtRows.Rows(i)("DSurType")
 
 
                             Next
@@ -718,11 +717,12 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                         _DtAns.AcceptChanges()
 
-                        RptAnesDoc.DataSource = _DtAns.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                        Dim _dtRows As DataTable = _DtAns.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                        RptAnesDoc.DataSource = _dtRows
                         RptAnesDoc.DataBind()
                         With RptAnesDoc
                             For i As Integer = 0 To RptAnesDoc.Items.Count - 1
-                                DirectCast(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = _DtAns.Rows(i)("DAnsType")
+                                DirectCast(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = _dtRows.Rows(i)("DAnsType")
 
 
                             Next

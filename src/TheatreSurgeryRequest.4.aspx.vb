@@ -310,14 +310,15 @@ Partial Class Theatre_TheatreSurgeryRequest
                                         _DtSurgn.Rows.Add(DrSurgn)
                                     Next
                                     _DtSurgn.AcceptChanges()
-                                    RptSurgens.DataSource = _DtSurgn.Select("", "ItemSlno")
+                                    Dim surRows As DataRow() = _DtSurgn.Select("", "ItemSlno")
+                                    RptSurgens.DataSource = surRows
                                     RptSurgens.DataBind()
 
                                     For item = 0 To RptSurgens.Items.Count - 1
                                         ' A DBNull type selects the first entry instead of being
                                         ' assigned as a value.
-                                        If Not IsDBNull(_DtSurgn.Rows(item)("DSurType")) Then
-                                            CType(RptSurgens.Items(item).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = _DtSurgn.Rows(item)("DSurType")
+                                        If Not IsDBNull(surRows(item)("DSurType")) Then
+                                            CType(RptSurgens.Items(item).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = surRows(item)("DSurType")
                                         Else
                                             CType(RptSurgens.Items(item).FindControl("cmbSurDoctorType"), DropDownList).SelectedIndex = 0
                                         End If
@@ -341,11 +342,12 @@ Partial Class Theatre_TheatreSurgeryRequest
                                         dtAnsDoctors.Rows.Add(DrAnsDoct)
                                     Next
                                     dtAnsDoctors.AcceptChanges()
-                                    RptAnsDoc.DataSource = dtAnsDoctors.Select("", "ItemSlno")
+                                    Dim ansRows As DataRow() = dtAnsDoctors.Select("", "ItemSlno")
+                                    RptAnsDoc.DataSource = ansRows
                                     RptAnsDoc.DataBind()
                                     For item = 0 To RptAnsDoc.Items.Count - 1
-                                        If Not IsDBNull(dtAnsDoctors.Rows(item)("DAnsType")) Then
-                                            CType(RptAnsDoc.Items(item).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = dtAnsDoctors.Rows(item)("DAnsType")
+                                        If Not IsDBNull(ansRows(item)("DAnsType")) Then
+                                            CType(RptAnsDoc.Items(item).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = ansRows(item)("DAnsType")
                                         Else
                                             CType(RptAnsDoc.Items(item).FindControl("cmbAnesDoctorType"), DropDownList).SelectedIndex = 0
                                         End If
@@ -624,15 +626,16 @@ Partial Class Theatre_TheatreSurgeryRequest
                         End If
                     Next
                     _DtSurgn.AcceptChanges()
-                    ' The same text sort applies here, and Rows(i) is again paired with repeater
-                    ' item i by position.
-                    rptSurgeonDetails.DataSource = _DtSurgn.Select("", "ItemSlno ASC")
+                    ' The same text sort applies here, and the types are restored from the same
+                    ' sorted rows that the repeater shows.
+                    Dim surRows As DataRow() = _DtSurgn.Select("", "ItemSlno ASC")
+                    rptSurgeonDetails.DataSource = surRows
                     rptSurgeonDetails.DataBind()
 
                     With rptSurgeonDetails
                         For item = 0 To rptSurgeonDetails.Items.Count - 1
-                            If Not IsDBNull(_DtSurgn.Rows(item)("DSurType")) Then
-                                CType(rptSurgeonDetails.Items(item).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = _DtSurgn.Rows(item)("DSurType")
+                            If Not IsDBNull(surRows(item)("DSurType")) Then
+                                CType(rptSurgeonDetails.Items(item).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = surRows(item)("DSurType")
                             Else
                                 CType(rptSurgeonDetails.Items(item).FindControl("cmbSurDoctorType"), DropDownList).SelectedIndex = 0
                             End If

@@ -80,23 +80,25 @@ Partial Class Theatre_TheatreSurgeryRequest
             ' repeater is rebound.
             If hidCancelRemoved.Value = "" Then
                 ' The sort is textual, so slots "1", "2", "10" come out as "1", "10", "2".
-                rptSurgens.DataSource = dtResult.Select("", "ItemSlno ASC")
+                Dim surRows As DataRow() = dtResult.Select("", "ItemSlno ASC")
+                rptSurgens.DataSource = surRows
                 rptSurgens.DataBind()
                 With rptSurgens
                     For i As Integer = 0 To rptSurgens.Items.Count - 1
-                        If Not IsDBNull(dtResult.Rows(i)("DSurType")) Then
-                            CType(.Items(i).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = dtResult.Rows(i)("DSurType")
+                        If Not IsDBNull(surRows(i)("DSurType")) Then
+                            CType(.Items(i).FindControl("cmbSurDoctorType"), DropDownList).SelectedValue = surRows(i)("DSurType")
                         Else
                             CType(.Items(i).FindControl("cmbSurDoctorType"), DropDownList).SelectedIndex = 0
                         End If
                     Next
                 End With
-                rptAnsDoc.DataSource = dtOrder.Select("", "ItemSlno ASC")
+                Dim ansRows As DataRow() = dtOrder.Select("", "ItemSlno ASC")
+                rptAnsDoc.DataSource = ansRows
                 rptAnsDoc.DataBind()
                 With rptAnsDoc
                     For i As Integer = 0 To rptAnsDoc.Items.Count - 1
-                        If Not IsDBNull(dtOrder.Rows(i)("DAnsType")) Then
-                            CType(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = dtOrder.Rows(i)("DAnsType")
+                        If Not IsDBNull(ansRows(i)("DAnsType")) Then
+                            CType(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = ansRows(i)("DAnsType")
                         Else
                             CType(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedIndex = 0
                         End If

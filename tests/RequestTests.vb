@@ -153,6 +153,30 @@ Public Class RequestTests
     End Sub
 
     <Fact>
+    Public Sub TenSurgeonsAndAnaesthetistsKeepTheirTypesWhenAddedAndOpenedAgain()
+        Const Row As String = "RptAddSurgery$ctl01$"
+        Dim page = PageWithPatient()
+        Dim ptNo = page.ValueOf("txtpatientId")
+        AddSurgery(page, Surgery(), "Knee", New Dictionary(Of String, String) From {{"ReqHead", "optNoHead"}})
+        For n = 2 To 10
+            Dim surgeon As New Dictionary(Of String, String) From {{Row & "txtDSurName", "Dr S" & n}, {Row & "hidSurDocCode", Doctor("Dr S" & n)}}
+            If n = 3 Then
+                surgeon(Row & "RptSurgens$ctl02$cmbSurDoctorType") = "ASTSURG01"
+                surgeon(Row & "RptAnsDoc$ctl02$cmbAnesDoctorType") = "SECONDANAS"
+            End If
+            page.Click(Row & "btnaddSurgens", surgeon)
+            page.Click(Row & "btnaddans", New Dictionary(Of String, String) From {{Row & "TxtDAnsName", "Dr A" & n}, {Row & "hidAnsDocCode", Doctor("Dr A" & n)}})
+        Next
+        Dim types = Function() {"RptSurgens|cmbSurDoctorType|Dr S2", "RptSurgens|cmbSurDoctorType|Dr S10", "RptAnsDoc|cmbAnesDoctorType|Dr A2", "RptAnsDoc|cmbAnesDoctorType|Dr A10"}.
+            Select(Function(x) x.Split("|"c)).Select(Function(x) page.Selected(x(1))(page.Texts("RptAddSurgery_ctl01_" & x(0)).IndexOf(x(2))))
+        Assert.Equal({"ASTSURG01", "NONE", "SECONDANAS", "NONE"}, types())
+        Save(page)
+        ViewList(page, ptNo)
+        page.ClickImage("RptItemDetails$ctl01$imgView")
+        Assert.Equal({"ASTSURG01", "NONE", "SECONDANAS", "NONE"}, types())
+    End Sub
+
+    <Fact>
     Public Sub DeletesAnEarlierRequestAfterConfirmation()
         Dim page = Composed()
         Dim ptNo = page.ValueOf("txtpatientId")
