@@ -463,9 +463,10 @@ Partial Class Theatre_TheatreSurgeryRequest
 
         Catch ex As Exception
             ' The log entry records the method name, message and raw URL. The page then carries on
-            ' rendering.
+            ' rendering and reports the failure to the user.
             Dim objNew As New GenFunction
             objNew.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl(), ex, "", "")
+            objNew.RunScript(Me, "ShowError('Error','Something went wrong');", False)
         End Try
     End Sub
 #End Region

@@ -127,7 +127,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                         Dim EQDto As New ResourceDetailDTO
                         EQDto.EqCode = CType(rptEquipment.Items(equi).FindControl("hdnEquipmentCode"), HtmlControls.HtmlInputHidden).Value
                         EQDto.EqType = "EQ"
-                        EQDto.Order = equiCount + 1
+                        equiCount += 1
+                        EQDto.Order = equiCount
                         EQDto.DoctorType = ""
                         EQDto.UserCode = Session("UserCode")
                         listEquipment.Add(EQDto)

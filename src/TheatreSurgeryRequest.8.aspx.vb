@@ -174,7 +174,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         If sQryDt <> "" Then
                             sb.AppendLine("<td class='TAL W2'>" + HttpUtility.HtmlEncode(sQryDt) + "</td>")
                         Else
-                            sb.AppendLine("<td class='TAL W2'>""" + "</td>")
+                            sb.AppendLine("<td class='TAL W2'>" + "</td>")
                         End If
                         ' The schedule date (TBD_DATE) is preferred and formatted. Without one,
                         ' the requested surgery date is shown as stored.
@@ -192,12 +192,12 @@ Partial Class Theatre_TheatreSurgeryRequest
                             sCancelLink = "<span style='font-weight:bold;color:red;'>(Schedule Cancelled)</span>"
                         End If
 
-                        If sQryDt <> "" Then
+                        If sTbdDt <> "" Then
                             ' The date is encoded but sCancelLink is appended raw, so its span
                             ' renders as markup.
                             sb.AppendLine("<td class='TAL W2'>" + HttpUtility.HtmlEncode(sTbdDt) + sCancelLink + "</td>")
                         Else
-                            sb.AppendLine("<td class='TAL W2'>""" + "</td>")
+                            sb.AppendLine("<td class='TAL W2'>" + "</td>")
                         End If
 
                         ' Database text is HTML-encoded before it goes into the markup string.
