@@ -58,16 +58,16 @@ Partial Public Class Theatre_TheatreSurgeryRequest
 
                 ' The columns are added without a type, so they hold strings and ItemSlno sorts as
                 ' text here, e.g. "10" comes before "2".
-                Dim sortedAns As DataRow() = _DtAns.Select("", "ItemSlno ASC")
-                p_RptAns.DataSource = sortedAns
+                Dim ansRows As DataRow() = _DtAns.Select("", "ItemSlno ASC")
+                p_RptAns.DataSource = ansRows
                 p_RptAns.DataBind()
                 With p_RptAns
                     For i = 0 To p_RptAns.Items.Count - 1
                         ' Binding recreates the dropdowns, so the chosen anaesthetist type is set
                         ' again after DataBind, from the same sorted rows. A row without a stored
                         ' type falls back to the first entry.
-                        If Not IsDBNull(sortedAns(i).Item("DAnsType")) Then
-                            CType(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = sortedAns(i).Item("DAnsType")
+                        If Not IsDBNull(ansRows(i).Item("DAnsType")) Then
+                            CType(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedValue = ansRows(i).Item("DAnsType")
                         Else
                             CType(.Items(i).FindControl("cmbAnesDoctorType"), DropDownList).SelectedIndex = 0
                         End If
