@@ -167,8 +167,9 @@ Public Class RequestTests
             page.Click(Row & "btnaddSurgens", surgeon)
             page.Click(Row & "btnaddans", New Dictionary(Of String, String) From {{Row & "TxtDAnsName", "Dr A" & n}, {Row & "hidAnsDocCode", Doctor("Dr A" & n)}})
         Next
-        Dim types = Function() {"RptSurgens|cmbSurDoctorType|Dr S2", "RptSurgens|cmbSurDoctorType|Dr S10", "RptAnsDoc|cmbAnesDoctorType|Dr A2", "RptAnsDoc|cmbAnesDoctorType|Dr A10"}.
-            Select(Function(x) x.Split("|"c)).Select(Function(x) page.Selected(x(1))(page.Texts("RptAddSurgery_ctl01_" & x(0)).IndexOf(x(2))))
+        Dim typeFor = Function(list As String, dropDown As String, name As String) page.Selected(dropDown)(page.Texts("RptAddSurgery_ctl01_" & list).IndexOf(name))
+        Dim types = Function() {typeFor("RptSurgens", "cmbSurDoctorType", "Dr S2"), typeFor("RptSurgens", "cmbSurDoctorType", "Dr S10"),
+                                typeFor("RptAnsDoc", "cmbAnesDoctorType", "Dr A2"), typeFor("RptAnsDoc", "cmbAnesDoctorType", "Dr A10")}
         Assert.Equal({"ASTSURG01", "NONE", "SECONDANAS", "NONE"}, types())
         Save(page)
         ViewList(page, ptNo)
