@@ -85,7 +85,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 ' The add-surgery entry fields sit under RptAddSurgery.Controls(0).Controls(0),
                 ' not in Items, so they are reached through that path. A surgery code from the
                 ' lookup is required unless free text is ticked.
-                If DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = "" And chkFreeText.Checked = False Then
+                If DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = "" And chkFreeText.Checked = False Then
                     _GenFx.RunScript(Me, "ShowError('Warning','Select a valid surgery');", False)
                     RptAddSurgery_TxtSurgeryName.Focus()
                     Exit Sub
@@ -125,7 +125,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                         Exit Sub
                     End If
                 End If
-                Dim _RptSurgery As Repeater = DirectCast(RptAddSurgery, Repeater)
                 _DtTempSurgery.Clear()
                 Dim _SurgeonsName As String
                 Dim _AnsName As String
@@ -161,54 +160,54 @@ Partial Class Theatre_TheatreSurgeryRequest
                     _DtTempDiag.Columns.Add("ItemSlno")
 
                     _Dtr = _DtTempSurgery.NewRow()
-                    _Dtr("SurgeryType") = DirectCast(_RptSurgery.Items(i).FindControl("lblSurType"), Label).Text
-                    _Dtr("SurgeryTypeCode") = DirectCast(_RptSurgery.Items(i).FindControl("hidSurTypeCode"), HtmlInputHidden).Value
-                    _Dtr("SurgeryName") = DirectCast(_RptSurgery.Items(i).FindControl("lblSurName"), Label).Text
-                    _Dtr("SurgeryAliasName") = DirectCast(_RptSurgery.Items(i).FindControl("lblAliasName"), Label).Text
-                    _Dtr("SurgeryCode") = DirectCast(_RptSurgery.Items(i).FindControl("hidSurNameCode"), HtmlInputHidden).Value
-                    _Dtr("SurgeryDuration") = DirectCast(_RptSurgery.Items(i).FindControl("txtSurDuration"), HtmlInputText).Value
-                    _Dtr("SurgeryCptCode") = DirectCast(_RptSurgery.Items(i).FindControl("lblCptCode"), Label).Text
+                    _Dtr("SurgeryType") = DirectCast(RptAddSurgery.Items(i).FindControl("lblSurType"), Label).Text
+                    _Dtr("SurgeryTypeCode") = DirectCast(RptAddSurgery.Items(i).FindControl("hidSurTypeCode"), HtmlInputHidden).Value
+                    _Dtr("SurgeryName") = DirectCast(RptAddSurgery.Items(i).FindControl("lblSurName"), Label).Text
+                    _Dtr("SurgeryAliasName") = DirectCast(RptAddSurgery.Items(i).FindControl("lblAliasName"), Label).Text
+                    _Dtr("SurgeryCode") = DirectCast(RptAddSurgery.Items(i).FindControl("hidSurNameCode"), HtmlInputHidden).Value
+                    _Dtr("SurgeryDuration") = DirectCast(RptAddSurgery.Items(i).FindControl("txtSurDuration"), HtmlInputText).Value
+                    _Dtr("SurgeryCptCode") = DirectCast(RptAddSurgery.Items(i).FindControl("lblCptCode"), Label).Text
 
-                    _Dtr("AnsType") = DirectCast(_RptSurgery.Items(i).FindControl("TxtAnsType"), HtmlInputText).Value
-                    _Dtr("AnsTypeCode") = DirectCast(_RptSurgery.Items(i).FindControl("hidAnsTypeCode"), HtmlInputHidden).Value
+                    _Dtr("AnsType") = DirectCast(RptAddSurgery.Items(i).FindControl("TxtAnsType"), HtmlInputText).Value
+                    _Dtr("AnsTypeCode") = DirectCast(RptAddSurgery.Items(i).FindControl("hidAnsTypeCode"), HtmlInputHidden).Value
 
-                    _Dtr("Remarks") = DirectCast(_RptSurgery.Items(i).FindControl("txtremarks"), HtmlTextArea).Value
-                    _Dtr("Saved") = DirectCast(_RptSurgery.Items(i).FindControl("hidSaved"), HtmlInputHidden).Value
+                    _Dtr("Remarks") = DirectCast(RptAddSurgery.Items(i).FindControl("txtremarks"), HtmlTextArea).Value
+                    _Dtr("Saved") = DirectCast(RptAddSurgery.Items(i).FindControl("hidSaved"), HtmlInputHidden).Value
                     ' Checkbox states go into untyped columns, so they are stored as the strings
                     ' "True" or "False".
-                    _Dtr("Reschedule") = DirectCast(_RptSurgery.Items(i).FindControl("chkReschedule"), HtmlInputCheckBox).Checked
-                    _Dtr("OtherDiagnosis") = DirectCast(_RptSurgery.Items(i).FindControl("txtOtherDiagnosis"), HtmlTextArea).Value
-                    _Dtr("PrioritySlno") = DirectCast(_RptSurgery.Items(i).FindControl("cmbHeadPriority"), HtmlSelect).Value
-                    _Dtr("SurgeryFreeText") = DirectCast(_RptSurgery.Items(i).FindControl("txtSurgeryFreeText"), HtmlTextArea).Value
+                    _Dtr("Reschedule") = DirectCast(RptAddSurgery.Items(i).FindControl("chkReschedule"), HtmlInputCheckBox).Checked
+                    _Dtr("OtherDiagnosis") = DirectCast(RptAddSurgery.Items(i).FindControl("txtOtherDiagnosis"), HtmlTextArea).Value
+                    _Dtr("PrioritySlno") = DirectCast(RptAddSurgery.Items(i).FindControl("cmbHeadPriority"), HtmlSelect).Value
+                    _Dtr("SurgeryFreeText") = DirectCast(RptAddSurgery.Items(i).FindControl("txtSurgeryFreeText"), HtmlTextArea).Value
                     ' ReqNo and Saved are carried through so existing rows keep them across the
                     ' rebind. A new row starts with "" and 0.
-                    _Dtr("ReqNo") = DirectCast(_RptSurgery.Items(i).FindControl("hdnSrSlno"), HtmlInputHidden).Value
-                    _Dtr("PrimarySurgery") = DirectCast(_RptSurgery.Items(i).FindControl("hdnPrimary"), HtmlInputHidden).Value
-                    _Dtr("PreOperativeInstruct") = DirectCast(_RptSurgery.Items(i).FindControl("txtPreOperative"), HtmlTextArea).Value
-                    _Dtr("Medical") = DirectCast(_RptSurgery.Items(i).FindControl("chkMedical"), HtmlInputCheckBox).Checked
-                    _Dtr("Surgical") = DirectCast(_RptSurgery.Items(i).FindControl("chkSurgical"), HtmlInputCheckBox).Checked
-                    _Dtr("Obs") = DirectCast(_RptSurgery.Items(i).FindControl("chkObsGyn"), HtmlInputCheckBox).Checked
-                    _Dtr("AdmsnOthers") = DirectCast(_RptSurgery.Items(i).FindControl("chkOthers"), HtmlInputCheckBox).Checked
-                    _Dtr("AdmsnOthersDetails") = DirectCast(_RptSurgery.Items(i).FindControl("txtOtherDet"), HtmlInputText).Value
-                    _Dtr("SurgicalAssistant") = DirectCast(_RptSurgery.Items(i).FindControl("chkSurgAssReq"), HtmlInputCheckBox).Checked
-                    _Dtr("IsolationRoom") = DirectCast(_RptSurgery.Items(i).FindControl("chkIsolationRoom"), HtmlInputCheckBox).Checked
-                    _Dtr("PreAnaesthesiaApp") = DirectCast(_RptSurgery.Items(i).FindControl("chkPreAnaesApp"), HtmlInputCheckBox).Checked
-                    _Dtr("BloodRequired") = DirectCast(_RptSurgery.Items(i).FindControl("chkBloodReq"), HtmlInputCheckBox).Checked
-                    _Dtr("BloodInvestigation") = DirectCast(_RptSurgery.Items(i).FindControl("chkBloodInvestigation"), HtmlInputCheckBox).Checked
-                    _Dtr("NoofUnits") = DirectCast(_RptSurgery.Items(i).FindControl("txtnoofblodunits"), HtmlInputText).Value
-                    _Dtr("Type") = DirectCast(_RptSurgery.Items(i).FindControl("txtBloodType"), HtmlInputText).Value
-                    _Dtr("Site") = DirectCast(_RptSurgery.Items(i).FindControl("txtSite"), HtmlInputText).Value
-                    _Dtr("Side") = DirectCast(_RptSurgery.Items(i).FindControl("txtSide"), HtmlInputText).Value
-                    _Dtr("SignificantMedical") = DirectCast(_RptSurgery.Items(i).FindControl("txtSigMedProbs"), HtmlTextArea).Value
-                    _Dtr("Prn_Stopmedicinedays") = DirectCast(_RptSurgery.Items(i).FindControl("txtNoofdays"), HtmlInputText).Value
-                    _Dtr("Prc_Medicines") = DirectCast(_RptSurgery.Items(i).FindControl("txtMedicineName"), HtmlTextArea).Value
-                    rptSurgeons = DirectCast(_RptSurgery.Items(i).FindControl("RptSurgens"), Repeater)
-                    rptAnesDoc = DirectCast(_RptSurgery.Items(i).FindControl("RptAnsDoc"), Repeater)
+                    _Dtr("ReqNo") = DirectCast(RptAddSurgery.Items(i).FindControl("hdnSrSlno"), HtmlInputHidden).Value
+                    _Dtr("PrimarySurgery") = DirectCast(RptAddSurgery.Items(i).FindControl("hdnPrimary"), HtmlInputHidden).Value
+                    _Dtr("PreOperativeInstruct") = DirectCast(RptAddSurgery.Items(i).FindControl("txtPreOperative"), HtmlTextArea).Value
+                    _Dtr("Medical") = DirectCast(RptAddSurgery.Items(i).FindControl("chkMedical"), HtmlInputCheckBox).Checked
+                    _Dtr("Surgical") = DirectCast(RptAddSurgery.Items(i).FindControl("chkSurgical"), HtmlInputCheckBox).Checked
+                    _Dtr("Obs") = DirectCast(RptAddSurgery.Items(i).FindControl("chkObsGyn"), HtmlInputCheckBox).Checked
+                    _Dtr("AdmsnOthers") = DirectCast(RptAddSurgery.Items(i).FindControl("chkOthers"), HtmlInputCheckBox).Checked
+                    _Dtr("AdmsnOthersDetails") = DirectCast(RptAddSurgery.Items(i).FindControl("txtOtherDet"), HtmlInputText).Value
+                    _Dtr("SurgicalAssistant") = DirectCast(RptAddSurgery.Items(i).FindControl("chkSurgAssReq"), HtmlInputCheckBox).Checked
+                    _Dtr("IsolationRoom") = DirectCast(RptAddSurgery.Items(i).FindControl("chkIsolationRoom"), HtmlInputCheckBox).Checked
+                    _Dtr("PreAnaesthesiaApp") = DirectCast(RptAddSurgery.Items(i).FindControl("chkPreAnaesApp"), HtmlInputCheckBox).Checked
+                    _Dtr("BloodRequired") = DirectCast(RptAddSurgery.Items(i).FindControl("chkBloodReq"), HtmlInputCheckBox).Checked
+                    _Dtr("BloodInvestigation") = DirectCast(RptAddSurgery.Items(i).FindControl("chkBloodInvestigation"), HtmlInputCheckBox).Checked
+                    _Dtr("NoofUnits") = DirectCast(RptAddSurgery.Items(i).FindControl("txtnoofblodunits"), HtmlInputText).Value
+                    _Dtr("Type") = DirectCast(RptAddSurgery.Items(i).FindControl("txtBloodType"), HtmlInputText).Value
+                    _Dtr("Site") = DirectCast(RptAddSurgery.Items(i).FindControl("txtSite"), HtmlInputText).Value
+                    _Dtr("Side") = DirectCast(RptAddSurgery.Items(i).FindControl("txtSide"), HtmlInputText).Value
+                    _Dtr("SignificantMedical") = DirectCast(RptAddSurgery.Items(i).FindControl("txtSigMedProbs"), HtmlTextArea).Value
+                    _Dtr("Prn_Stopmedicinedays") = DirectCast(RptAddSurgery.Items(i).FindControl("txtNoofdays"), HtmlInputText).Value
+                    _Dtr("Prc_Medicines") = DirectCast(RptAddSurgery.Items(i).FindControl("txtMedicineName"), HtmlTextArea).Value
+                    rptSurgeons = DirectCast(RptAddSurgery.Items(i).FindControl("RptSurgens"), Repeater)
+                    rptAnesDoc = DirectCast(RptAddSurgery.Items(i).FindControl("RptAnsDoc"), Repeater)
 
-                    cmbSurPriority = DirectCast(_RptSurgery.Items(i).FindControl("DdlSurPriority"), DropDownList)
-                    cmbWoundLevel = DirectCast(_RptSurgery.Items(i).FindControl("cmbWoundLevel"), DropDownList)
-                    cmbPaymentType = DirectCast(_RptSurgery.Items(i).FindControl("cmbPaymentType"), DropDownList)
-                    cmbSurPosition = DirectCast(_RptSurgery.Items(i).FindControl("cmbSurPosition"), DropDownList)
+                    cmbSurPriority = DirectCast(RptAddSurgery.Items(i).FindControl("DdlSurPriority"), DropDownList)
+                    cmbWoundLevel = DirectCast(RptAddSurgery.Items(i).FindControl("cmbWoundLevel"), DropDownList)
+                    cmbPaymentType = DirectCast(RptAddSurgery.Items(i).FindControl("cmbPaymentType"), DropDownList)
+                    cmbSurPosition = DirectCast(RptAddSurgery.Items(i).FindControl("cmbSurPosition"), DropDownList)
                     ' The four dropdown selections have no column in _DtTempSurgery. They are kept
                     ' here by row index and reapplied at 381 after the rebind.
                     _ArrPriority.Add(cmbSurPriority.SelectedValue)
@@ -242,7 +241,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         ' CopyToDataTable throws on an empty row sequence, hence the count test. A
                         ' row with no surgeons gets an empty table with no columns. ItemSlno is an
                         ' untyped string column, so the sort is textual: "10" comes before "2".
-                        _DtTempSurgeons = If(_DtTempSurgeons.[Select]("", "ItemSlno ASC").Count > 0, _DtTempSurgeons.[Select]("", "ItemSlno ASC").CopyToDataTable(), New DataTable())
+                        _DtTempSurgeons = If(_DtTempSurgeons.Select("", "ItemSlno ASC").Count > 0, _DtTempSurgeons.Select("", "ItemSlno ASC").CopyToDataTable(), New DataTable())
                         _DtTempSurgeons.AcceptChanges()
                         _DtSurSet.Tables.Add(_DtTempSurgeons)
 
@@ -265,13 +264,13 @@ Partial Class Theatre_TheatreSurgeryRequest
                             End If
                             _DtTempAnesthetists.Rows.Add(_DtrAns)
                         Next
-                        _DtTempAnesthetists = If(_DtTempAnesthetists.[Select]("", "ItemSlno ASC").Count > 0, _DtTempAnesthetists.[Select]("", "ItemSlno ASC").CopyToDataTable(), New DataTable())
+                        _DtTempAnesthetists = If(_DtTempAnesthetists.Select("", "ItemSlno ASC").Count > 0, _DtTempAnesthetists.Select("", "ItemSlno ASC").CopyToDataTable(), New DataTable())
                         _DtAnsSet.Tables.Add(_DtTempAnesthetists)
                     End With
                     _Dtr("SurgeonName") = _SurgeonsName
                     _Dtr("Anaesthesiologist") = _AnsName
                     _DtTempSurgery.Rows.Add(_Dtr)
-                    rptDiagnosis = DirectCast(_RptSurgery.Items(i).FindControl("RptDiagnosis"), Repeater)
+                    rptDiagnosis = DirectCast(RptAddSurgery.Items(i).FindControl("RptDiagnosis"), Repeater)
                     With rptDiagnosis
                         For k As Integer = 0 To rptDiagnosis.Items.Count - 1
                             _DtrDiag = _DtTempDiag.NewRow()
@@ -285,28 +284,27 @@ Partial Class Theatre_TheatreSurgeryRequest
                             _DtTempDiag.Rows.Add(_DtrDiag)
                         Next
                     End With
-                    _DtTempDiag = If(_DtTempDiag.[Select]("", "ItemSlno ASC").Count > 0, _DtTempDiag.[Select]("", "ItemSlno ASC").CopyToDataTable(), New DataTable())
+                    _DtTempDiag = If(_DtTempDiag.Select("", "ItemSlno ASC").Count > 0, _DtTempDiag.Select("", "ItemSlno ASC").CopyToDataTable(), New DataTable())
                     _DtDiagSet.Tables.Add(_DtTempDiag)
 
                 Next
 
-                Dim _RptSurgeryheader As System.Web.UI.WebControls.Repeater = DirectCast(RptAddSurgery, Repeater)
                 ' A blank surgery code (a free-text surgery) becomes "0" just for the duplicate
                 ' test below. Existing free-text rows store SurgeryCode as "", so they never match
                 ' "0", and several free-text surgeries can be added. The code is set back to ""
                 ' before it is stored.
-                If DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = "" Then
-                    DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = "0"
+                If DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = "" Then
+                    DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = "0"
 
                 End If
                 ' Duplicate test by surgery code against the rows just read back. A match warns
                 ' and exits before any rebind, so the page keeps its posted state.
-                If _DtTempSurgery.[Select]("SurgeryCode='" & DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value & "'").Count = 0 Then
+                If _DtTempSurgery.Select("SurgeryCode='" & DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value & "'").Count = 0 Then
                     _Dtr = _DtTempSurgery.NewRow()
-                    If (DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value) = "0" Then
+                    If (DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value) = "0" Then
                         ' Restores the blank code, so neither the stored row nor the entry field
                         ' keeps the "0" used for the test.
-                        DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = ""
+                        DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value = ""
                     End If
                     ' The new row takes its anaesthesia, surgeon and anticoagulant details from
                     ' the header entry fields, not from any existing row.
@@ -336,17 +334,17 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                     _Dtr("SurgeryType") = RptAddSurgery_TxtSurgeryType.Value
 
-                    _Dtr("SurgeryTypeCode") = DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryTypeCode"), HtmlInputHidden).Value
+                    _Dtr("SurgeryTypeCode") = DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryTypeCode"), HtmlInputHidden).Value
                     _Dtr("SurgeryName") = RptAddSurgery_TxtSurgeryName.Value
 
 
-                    _Dtr("SurgeryCode") = DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryCode"), HtmlInputHidden).Value
+                    _Dtr("SurgeryCode") = DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryCode"), HtmlInputHidden).Value
 
                     ' Duration, CPT code and alias come from hidden fields filled by the surgery
                     ' lookup, not from typed text.
-                    _Dtr("SurgeryDuration") = DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidSurgeryDuration"), HtmlInputHidden).Value
-                    _Dtr("SurgeryCptCode") = DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidCptCode"), HtmlInputHidden).Value
-                    _Dtr("SurgeryAliasName") = DirectCast(DirectCast(DirectCast(RptAddSurgery.Controls(0), System.Web.UI.Control).Controls(0), System.Web.UI.Control).FindControl("hidAliasName"), HtmlInputHidden).Value
+                    _Dtr("SurgeryDuration") = DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidSurgeryDuration"), HtmlInputHidden).Value
+                    _Dtr("SurgeryCptCode") = DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidCptCode"), HtmlInputHidden).Value
+                    _Dtr("SurgeryAliasName") = DirectCast(RptAddSurgery.Controls(0).Controls(0).FindControl("hidAliasName"), HtmlInputHidden).Value
                     _Dtr("SurgeryFreeText") = txtSurgeryText.Value
                     _Dtr("ReqNo") = ""
                     _Dtr("SurgeonName") = txtReq_Docname.Value
@@ -378,21 +376,21 @@ Partial Class Theatre_TheatreSurgeryRequest
                 RptAddSurgery.DataBind()
                 Dim _TxtDSurName As HtmlInputText = New HtmlInputText()
 
-                With _RptSurgeryheader
+                With RptAddSurgery
                     For i As Integer = 0 To RptAddSurgery.Items.Count - 1
 
 
                         ' The anticoagulant yes/no pair is derived from whether the row has a
                         ' medicine name; the choice itself is not stored in the row.
-                        If DirectCast(_RptSurgeryheader.Items(i).FindControl("txtMedicineName"), HtmlTextArea).Value.Trim() <> "" Then
+                        If DirectCast(RptAddSurgery.Items(i).FindControl("txtMedicineName"), HtmlTextArea).Value.Trim() <> "" Then
 
-                            DirectCast(_RptSurgeryheader.Items(i).FindControl("rdoYes"), RadioButton).Checked = True
-                            DirectCast(_RptSurgeryheader.Items(i).FindControl("rdoNo"), RadioButton).Checked = False
+                            DirectCast(RptAddSurgery.Items(i).FindControl("rdoYes"), RadioButton).Checked = True
+                            DirectCast(RptAddSurgery.Items(i).FindControl("rdoNo"), RadioButton).Checked = False
                         Else
 
 
-                            DirectCast(_RptSurgeryheader.Items(i).FindControl("rdoYes"), RadioButton).Checked = False
-                            DirectCast(_RptSurgeryheader.Items(i).FindControl("rdoNo"), RadioButton).Checked = True
+                            DirectCast(RptAddSurgery.Items(i).FindControl("rdoYes"), RadioButton).Checked = False
+                            DirectCast(RptAddSurgery.Items(i).FindControl("rdoNo"), RadioButton).Checked = True
                         End If
 
                         ' Each Focus call replaces the previous one, so the surgeon box of the
@@ -507,7 +505,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _hidSurDocCode = DirectCast(e.Item.FindControl("hidSurDocCode"), HtmlInputHidden)
                 ' Removed doctors stay in _DtSurgn with Removed = "1", so a doctor removed earlier
                 ' still counts as already added.
-                If _DtSurgn.[Select]("DSurCode='" & _hidSurDocCode.Value & "'").Count = 0 Then
+                If _DtSurgn.Select("DSurCode='" & _hidSurDocCode.Value & "'").Count = 0 Then
 
                     If _TxtDSurName.Value <> "" Then
 
@@ -517,7 +515,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         _Dtr("DSurType") = ""
                         _Dtr("Removed") = 0
                         _DtSurgn.Rows.Add(_Dtr)
-                        Dim _dtRows As DataTable = _DtSurgn.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                        Dim _dtRows As DataTable = _DtSurgn.Select("", "ItemSlno ASC").CopyToDataTable()
 
                         _DtSurgn.AcceptChanges()
                         RptSrgn.DataSource = _dtRows
@@ -538,7 +536,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                     Else
                         _GenFx.RunScript(Me, "ShowError('Warning','Please add a doctor');", False)
-                        RptSrgn.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC")
+                        RptSrgn.DataSource = _DtSurgn.Select("", "ItemSlno ASC")
                         RptSrgn.DataBind()
                         With RptSrgn
                             For i As Integer = 0 To RptSrgn.Items.Count - 1
@@ -553,7 +551,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                 Else
                     _GenFx.RunScript(Me, "ShowError('Warning','Doctor already exist');", False)
-                    RptSrgn.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                    RptSrgn.DataSource = _DtSurgn.Select("", "ItemSlno ASC").CopyToDataTable()
                     RptSrgn.DataBind()
                     With RptSrgn
                         For i As Integer = 0 To RptSrgn.Items.Count - 1
@@ -597,7 +595,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                     Next
                 End With
-                RptAnesDoc.DataSource = _DtAns.[Select]("", "ItemSlno ASC")
+                RptAnesDoc.DataSource = _DtAns.Select("", "ItemSlno ASC")
                 RptAnesDoc.DataBind()
                 With RptAnesDoc
                     For i As Integer = 0 To RptAnesDoc.Items.Count - 1
@@ -705,7 +703,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _TxtDAnsName = DirectCast(e.Item.FindControl("TxtDAnsName"), HtmlInputText)
                 _hidAnsDocCode = DirectCast(e.Item.FindControl("hidAnsDocCode"), HtmlInputHidden)
                 ' As with surgeons, removed anaesthetists still count as present.
-                If _DtAns.[Select]("DAnsCode='" & _hidAnsDocCode.Value & "'").Count = 0 Then
+                If _DtAns.Select("DAnsCode='" & _hidAnsDocCode.Value & "'").Count = 0 Then
                     If _TxtDAnsName.Value <> "" Then
 
                         _Dtr("DAnsName") = _TxtDAnsName.Value
@@ -717,7 +715,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                         _DtAns.AcceptChanges()
 
-                        Dim _dtRows As DataTable = _DtAns.[Select]("", "ItemSlno ASC").CopyToDataTable()
+                        Dim _dtRows As DataTable = _DtAns.Select("", "ItemSlno ASC").CopyToDataTable()
                         RptAnesDoc.DataSource = _dtRows
                         RptAnesDoc.DataBind()
                         With RptAnesDoc
@@ -770,7 +768,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 End With
                 ' No surgeon is added here; the surgeon list is only redrawn alongside the
                 ' anaesthetist change.
-                _RptSurgeons.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC")
+                _RptSurgeons.DataSource = _DtSurgn.Select("", "ItemSlno ASC")
                 _RptSurgeons.DataBind()
                 With _RptSurgeons
                     For i As Integer = 0 To _RptSurgeons.Items.Count - 1
@@ -880,7 +878,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _hidDiagCode = DirectCast(e.Item.FindControl("hidDiagnosisCode"), HtmlInputHidden)
                 _MainDiagVersion = DirectCast(e.Item.FindControl("hidMainDiagVersion"), HtmlInputHidden)
                 ' Duplicate test by diagnosis code, including rows marked removed.
-                If _DtDiag.[Select]("[DiagnosisCode]='" & _hidDiagCode.Value & "'").Count = 0 Then
+                If _DtDiag.Select("[DiagnosisCode]='" & _hidDiagCode.Value & "'").Count = 0 Then
                     If _TxtDiagName.Value <> "" Then
                         _Dtr("DiagnosisName") = _TxtDiagName.Value
                         _Dtr("DiagnosisCode") = _hidDiagCode.Value
@@ -940,7 +938,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                     Next
                 End With
-                RptAnesDoc.DataSource = _DtAns.[Select]("", "ItemSlno ASC")
+                RptAnesDoc.DataSource = _DtAns.Select("", "ItemSlno ASC")
                 RptAnesDoc.DataBind()
                 With RptAnesDoc
                     For i As Integer = 0 To RptAnesDoc.Items.Count - 1
@@ -972,7 +970,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         _DtSurgn.Rows.Add(_Dtr)
                     Next
                 End With
-                RptSrgn.DataSource = _DtSurgn.[Select]("", "ItemSlno ASC")
+                RptSrgn.DataSource = _DtSurgn.Select("", "ItemSlno ASC")
                 RptSrgn.DataBind()
                 With RptSrgn
                     For i As Integer = 0 To RptSrgn.Items.Count - 1
