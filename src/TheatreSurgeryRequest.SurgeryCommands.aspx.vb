@@ -32,7 +32,7 @@ Partial Class Theatre_TheatreSurgeryRequest
         Dim _DtrDiag As DataRow
         Dim iItemslno As Integer = 0
         Dim iItemslnotemp As Integer = 0
-        ' Columns of the surgery row table, used as RptAddSurgery's data source at 328. All are
+        ' Columns of the surgery row table, used as RptAddSurgery's data source below. All are
         ' untyped, so values are held as strings.
         _DtTempSurgery.Columns.Add("SurgeryType")
         _DtTempSurgery.Columns.Add("SurgeryTypeCode")
@@ -112,7 +112,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                     End If
                 End If
                 ' Choosing yes for anticoagulants makes the medicine name and the
-                ' stop-before-surgery days mandatory. Both are copied into the new row at 314.
+                ' stop-before-surgery days mandatory. Both are copied into the new row below.
                 If optYesHead.Checked Then
                     If txtMedicineNameHead.Value.Trim() = "" Then
                         _GenFx.RunScript(Me, "ShowError('Warning','Please enter anticoagulant medicine name');", False)
@@ -128,7 +128,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _DtTempSurgery.Clear()
                 Dim _SurgeonsName As String
                 Dim _AnsName As String
-                ' Snapshot every existing row's posted values before the rebind at 329. That
+                ' Snapshot every existing row's posted values before the rebind below. That
                 ' rebind recreates all items and would otherwise drop what the user typed or
                 ' picked in them.
                 For i As Integer = 0 To RptAddSurgery.Items.Count - 1
@@ -209,7 +209,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                     cmbPaymentType = DirectCast(RptAddSurgery.Items(i).FindControl("cmbPaymentType"), DropDownList)
                     cmbSurPosition = DirectCast(RptAddSurgery.Items(i).FindControl("cmbSurPosition"), DropDownList)
                     ' The four dropdown selections have no column in _DtTempSurgery. They are kept
-                    ' here by row index and reapplied at 381 after the rebind.
+                    ' here by row index and reapplied after the rebind.
                     _ArrPriority.Add(cmbSurPriority.SelectedValue)
                     _ArrWoundLevel.Add(cmbWoundLevel.SelectedValue)
                     _ArrPaymentType.Add(cmbPaymentType.SelectedValue)
@@ -370,7 +370,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
 
                 ' Rebinding recreates every item. Nested repeaters and dropdowns come back empty
-                ' until the loop at 353 refills them.
+                ' until the loop below refills them.
                 _DtTempSurgery.AcceptChanges()
                 RptAddSurgery.DataSource = _DtTempSurgery
                 RptAddSurgery.DataBind()
