@@ -80,8 +80,8 @@ Partial Class Theatre_TheatreSurgeryRequest
             DT.Columns.Add("PrimarySurgery")
             DT.Columns.Add("PreOperativeInstruct")
 
-            Dim dRepSurgeon, dRepAns, rptDiag As New Repeater
-            Dim ddlSurPriority, CmbWoundLevel, cmbPaymentType, cmbSurPosition As New DropDownList
+            Dim dRepSurgeon, dRepAns, rptDiag As Repeater
+            Dim ddlSurPriority, CmbWoundLevel, cmbPaymentType, cmbSurPosition As DropDownList
             Dim intIns, intAll, intSur, intAns, intDiag As Integer
 
             ' If no row is marked "Y", the first row acts as primary. If several are marked, the
@@ -287,7 +287,7 @@ Partial Class Theatre_TheatreSurgeryRequest
             RptAddSurgery.DataSource = DT
             RptAddSurgery.DataBind()
 
-            Dim txtInsert As New HtmlControls.HtmlInputText
+            Dim txtInsert As HtmlControls.HtmlInputText
             With RptAddSurgery
                 For intIns = 0 To RptAddSurgery.Items.Count - 1
 

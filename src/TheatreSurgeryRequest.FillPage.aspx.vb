@@ -35,13 +35,11 @@ Partial Public Class Theatre_TheatreSurgeryRequest
                     TxtAnaesthesiaType.Value = DtApList.Rows(0)("AnsType").ToString()
                     hdnAnasthTypecode.Value = DtApList.Rows(0)("AnsTypeCode").ToString()
                     txtPreOperative.Value = DtApList.Rows(0)("PreOperativeInstruct").ToString()
-                    Dim DtAsgndResource As New DataTable
-                    DtAsgndResource = bll.GetResourceAssignDet(DtApList.Rows(0)("ReqNo").ToString())
+                    Dim DtAsgndResource As DataTable = bll.GetResourceAssignDet(DtApList.Rows(0)("ReqNo").ToString())
                     ' The first anaesthesiologist by SRN_ORDER is the one shown. CopyToDataTable
                     ' throws on an empty row array, which is why the match count is checked first.
                     If DtAsgndResource.Select("TBC_TYPE='AN'", "SRN_ORDER").Length > 0 Then
-                        Dim DtAnaAsgndResource As New DataTable
-                        DtAnaAsgndResource = DtAsgndResource.Select("TBC_TYPE='AN'", "SRN_ORDER").CopyToDataTable()
+                        Dim DtAnaAsgndResource As DataTable = DtAsgndResource.Select("TBC_TYPE='AN'", "SRN_ORDER").CopyToDataTable()
                         If DtAnaAsgndResource.Rows.Count > 0 Then
                             TxtAnaesthesiologist.Value = DtAnaAsgndResource.Rows(0)("DOC_NAME").ToString()
                             hdnanasthCode.Value = DtAnaAsgndResource.Rows(0)("DO_CODE").ToString()
@@ -89,7 +87,7 @@ Partial Public Class Theatre_TheatreSurgeryRequest
             End If
 
 
-            Dim dTable As DataTable = New DataTable
+            Dim dTable As DataTable
 
             ' The first row's doctor becomes the requesting doctor. A DBNull name or code is shown
             ' as empty.

@@ -15,8 +15,7 @@ Partial Public Class Theatre_TheatreSurgeryRequest
         Dim _genFun As New GenFunction
         Dim i As Integer
         Dim Ans As DataRow
-        Dim p_RptAns As New Repeater
-        p_RptAns = source
+        Dim p_RptAns As Repeater = source
         ' Columns are added on every command, so _DtAns must hold a table with none of these
         ' columns yet.
         With _DtAns

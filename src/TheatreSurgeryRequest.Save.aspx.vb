@@ -10,9 +10,9 @@ Partial Class Theatre_TheatreSurgeryRequest
     Private Sub SaveSurgeryRequest()
         Dim TheatreBLL As New TheaterBLL
         Dim listSurgeryRequest As New List(Of SurgeryRequestDto)
-        Dim RptSurgens As New Repeater
-        Dim RptAnsDoc As New Repeater
-        Dim RptDiagnosis As New Repeater
+        Dim RptSurgens As Repeater
+        Dim RptAnsDoc As Repeater
+        Dim RptDiagnosis As Repeater
         Try
             If ValidatePage() Then
                 For i As Integer = 0 To RptAddSurgery.Items.Count - 1
@@ -56,8 +56,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         SurgeryRequdto.OuCode = Request("ou_code").Trim.ToString()
                     ElseIf hdnBdCode.Value <> "" Then
                         Dim bllTh As New TheaterBLL
-                        Dim dtLoc As New DataTable
-                        dtLoc = bllTh.GetPatientOutlet(hdnBdCode.Value)
+                        Dim dtLoc As DataTable = bllTh.GetPatientOutlet(hdnBdCode.Value)
                         If dtLoc.Rows.Count > 0 Then
                             SurgeryRequdto.OuCode = dtLoc.Rows(0)("OutletCode")
                         End If
@@ -120,9 +119,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                     'Add Equipments
                     Dim listEquipment As New List(Of ResourceDetailDTO)
 
-                    Dim rptEquipment As New Repeater
+                    Dim rptEquipment As Repeater = CType(RptAddSurgery.Items(i).FindControl("rptEquipmentHead"), Repeater)
                     Dim equiCount As Integer = 0
-                    rptEquipment = CType(RptAddSurgery.Items(i).FindControl("rptEquipmentHead"), Repeater)
                     For equi As Integer = 0 To rptEquipment.Items.Count - 1
                         Dim EQDto As New ResourceDetailDTO
                         EQDto.EqCode = CType(rptEquipment.Items(equi).FindControl("hdnEquipmentCode"), HtmlControls.HtmlInputHidden).Value
@@ -244,7 +242,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                     listSurgeryRequest.Add(SurgeryRequdto)
                 Next
-                Dim objmsg As New Object
+                Dim objmsg As Object
                 If hidRemovedVal.Value = "" Then
                     objmsg = TheatreBLL.SaveSurgeryRequest(listSurgeryRequest)
                 Else
@@ -295,8 +293,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                                     txtpatientId.Focus()
                                 End If
 
-                                Dim dtLastSaved As New DataTable
-                                dtLastSaved = New TheaterBLL().GetLastSavedSurgReqMast(hdnLastSavePtNo.Value, hdnLastSaveReqDoCode.Value)
+                                Dim dtLastSaved As DataTable = New TheaterBLL().GetLastSavedSurgReqMast(hdnLastSavePtNo.Value, hdnLastSaveReqDoCode.Value)
                                 If dtLastSaved.Rows.Count > 0 Then
                                     hdnLastSaveSrSlno.Value = dtLastSaved.Rows(0)("srslno")
                                     hidPrevSlno.Value = dtLastSaved.Rows(0)("srslno")
@@ -322,9 +319,9 @@ Partial Class Theatre_TheatreSurgeryRequest
 
     Private Function ValidatePage() As Boolean
         Dim GenFunc As New GenFunction
-        Dim RptSurgens As New Repeater
-        Dim RptAnsDoc As New Repeater
-        Dim RptDiagnosis As New Repeater
+        Dim RptSurgens As Repeater
+        Dim RptAnsDoc As Repeater
+        Dim RptDiagnosis As Repeater
         If txtpatientId.Value.Length = 0 Then
             GenFunc.RunScript(Me, "ShowError('Warning','Please enter patient id');", False)
             txtpatientId.Focus()

@@ -74,13 +74,13 @@ Partial Class Theatre_TheatreSurgeryRequest
         _DtTempSurgery.Columns.Add("PreOperativeInstruct")
         Select Case e.CommandName
             Case "AddRow"
-                Dim rptSurgeons As New Repeater()
-                Dim rptAnesDoc As New Repeater()
-                Dim rptDiagnosis As New Repeater()
-                Dim cmbSurPriority As New DropDownList()
-                Dim cmbWoundLevel As New DropDownList()
-                Dim cmbPaymentType As New DropDownList()
-                Dim cmbSurPosition As New DropDownList()
+                Dim rptSurgeons As Repeater
+                Dim rptAnesDoc As Repeater
+                Dim rptDiagnosis As Repeater
+                Dim cmbSurPriority As DropDownList
+                Dim cmbWoundLevel As DropDownList
+                Dim cmbPaymentType As DropDownList
+                Dim cmbSurPosition As DropDownList
 
                 ' The add-surgery entry fields sit under RptAddSurgery.Controls(0).Controls(0),
                 ' not in Items, so they are reached through that path. A surgery code from the
@@ -374,7 +374,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _DtTempSurgery.AcceptChanges()
                 RptAddSurgery.DataSource = _DtTempSurgery
                 RptAddSurgery.DataBind()
-                Dim _TxtDSurName As HtmlInputText = New HtmlInputText()
+                Dim _TxtDSurName As HtmlInputText
 
                 With RptAddSurgery
                     For i As Integer = 0 To RptAddSurgery.Items.Count - 1
@@ -456,9 +456,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                 txtPreOperative.Value = ""
 
             Case "AddSurgens"
-                Dim RptSrgn As New Repeater()
+                Dim RptSrgn As Repeater = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
 
-                RptSrgn = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
                 ' The doctor code is filled only by picking from the lookup. Typed text alone
                 ' leaves it blank and is refused here.
                 If DirectCast(e.Item.FindControl("hidSurDocCode"), HtmlInputHidden).Value = "" Then
@@ -497,12 +496,10 @@ Partial Class Theatre_TheatreSurgeryRequest
 
 
                 _Dtr = _DtSurgn.NewRow()
-                Dim _TxtDSurName As New HtmlInputText()
-                Dim _hidSurDocCode As New HtmlInputHidden()
+                Dim _TxtDSurName As HtmlInputText = DirectCast(e.Item.FindControl("txtDSurName"), HtmlInputText)
+                Dim _hidSurDocCode As HtmlInputHidden = DirectCast(e.Item.FindControl("hidSurDocCode"), HtmlInputHidden)
 
                 Dim ddllname As New DropDownList()
-                _TxtDSurName = DirectCast(e.Item.FindControl("txtDSurName"), HtmlInputText)
-                _hidSurDocCode = DirectCast(e.Item.FindControl("hidSurDocCode"), HtmlInputHidden)
                 ' Removed doctors stay in _DtSurgn with Removed = "1", so a doctor removed earlier
                 ' still counts as already added.
                 If _DtSurgn.Select("DSurCode='" & _hidSurDocCode.Value & "'").Count = 0 Then
@@ -569,9 +566,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                 ' After a surgeon is added, the same row's anaesthetists, diagnoses and toggled
                 ' sections are read back and rebound too, each with its dropdown selections
                 ' reapplied.
-                Dim RptAnesDoc As New Repeater()
+                Dim RptAnesDoc As Repeater = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
 
-                RptAnesDoc = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
                 _DtAns.Columns.Add("DAnsName")
                 _DtAns.Columns.Add("DAnsCode")
                 _DtAns.Columns.Add("DAnsType")
@@ -612,8 +608,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _DtDiag.Columns.Add("Removed")
                 _DtDiag.Columns.Add("ItemSlno")
 
-                Dim rptDiagnosis As New Repeater()
-                rptDiagnosis = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
+                Dim rptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
                 With rptDiagnosis
                     For j As Integer = 0 To rptDiagnosis.Items.Count - 1
                         _Dtr = _DtDiag.NewRow()
@@ -664,9 +659,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                 End If
             Case "AddAnaesthetists"
 
-                Dim RptAnesDoc As New Repeater()
+                Dim RptAnesDoc As Repeater = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
 
-                RptAnesDoc = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
                 ' Same rule as for surgeons: a code from the lookup is required.
                 If DirectCast(e.Item.FindControl("hidAnsDocCode"), HtmlInputHidden).Value = "" Then
 
@@ -697,11 +691,9 @@ Partial Class Theatre_TheatreSurgeryRequest
                 End With
 
                 _Dtr = _DtAns.NewRow()
-                Dim _TxtDAnsName As New HtmlInputText()
-                Dim _hidAnsDocCode As New HtmlInputHidden()
+                Dim _TxtDAnsName As HtmlInputText = DirectCast(e.Item.FindControl("TxtDAnsName"), HtmlInputText)
+                Dim _hidAnsDocCode As HtmlInputHidden = DirectCast(e.Item.FindControl("hidAnsDocCode"), HtmlInputHidden)
 
-                _TxtDAnsName = DirectCast(e.Item.FindControl("TxtDAnsName"), HtmlInputText)
-                _hidAnsDocCode = DirectCast(e.Item.FindControl("hidAnsDocCode"), HtmlInputHidden)
                 ' As with surgeons, removed anaesthetists still count as present.
                 If _DtAns.Select("DAnsCode='" & _hidAnsDocCode.Value & "'").Count = 0 Then
                     If _TxtDAnsName.Value <> "" Then
@@ -744,9 +736,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                     Exit Sub
                 End If
 
-                Dim _RptSurgeons As New Repeater()
+                Dim _RptSurgeons As Repeater = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
 
-                _RptSurgeons = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
                 _DtSurgn.Columns.Add("DSurName")
                 _DtSurgn.Columns.Add("DSurCode")
                 _DtSurgn.Columns.Add("DSurType")
@@ -788,8 +779,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                 _DtDiag.Columns.Add("Removed")
                 _DtDiag.Columns.Add("ItemSlno")
 
-                Dim rptDiagnosis As New Repeater()
-                rptDiagnosis = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
+                Dim rptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
                 With rptDiagnosis
                     For j As Integer = 0 To rptDiagnosis.Items.Count - 1
                         _Dtr = _DtDiag.NewRow()
@@ -855,8 +845,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
 
                 End If
-                Dim rptDiagnosis As New Repeater()
-                rptDiagnosis = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
+                Dim rptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
                 With rptDiagnosis
                     For i As Integer = 0 To rptDiagnosis.Items.Count - 1
                         _Dtr = _DtDiag.NewRow()
@@ -871,12 +860,9 @@ Partial Class Theatre_TheatreSurgeryRequest
                     Next
                 End With
                 _Dtr = _DtDiag.NewRow()
-                Dim _TxtDiagName As New HtmlInputText()
-                Dim _hidDiagCode As New HtmlInputHidden()
-                Dim _MainDiagVersion As New HtmlInputHidden()
-                _TxtDiagName = DirectCast(e.Item.FindControl("txtDiagnosisName"), HtmlInputText)
-                _hidDiagCode = DirectCast(e.Item.FindControl("hidDiagnosisCode"), HtmlInputHidden)
-                _MainDiagVersion = DirectCast(e.Item.FindControl("hidMainDiagVersion"), HtmlInputHidden)
+                Dim _TxtDiagName As HtmlInputText = DirectCast(e.Item.FindControl("txtDiagnosisName"), HtmlInputText)
+                Dim _hidDiagCode As HtmlInputHidden = DirectCast(e.Item.FindControl("hidDiagnosisCode"), HtmlInputHidden)
+                Dim _MainDiagVersion As HtmlInputHidden = DirectCast(e.Item.FindControl("hidMainDiagVersion"), HtmlInputHidden)
                 ' Duplicate test by diagnosis code, including rows marked removed.
                 If _DtDiag.Select("[DiagnosisCode]='" & _hidDiagCode.Value & "'").Count = 0 Then
                     If _TxtDiagName.Value <> "" Then
@@ -915,9 +901,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                     Exit Sub
                 End If
 
-                Dim RptAnesDoc As New Repeater()
+                Dim RptAnesDoc As Repeater = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
 
-                RptAnesDoc = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
                 _DtAns.Columns.Add("DAnsName")
                 _DtAns.Columns.Add("DAnsCode")
                 _DtAns.Columns.Add("DAnsType")
@@ -948,9 +933,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                     Next
                 End With
 
-                Dim RptSrgn As New Repeater()
+                Dim RptSrgn As Repeater = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
 
-                RptSrgn = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
                 _DtSurgn.Columns.Add("DSurName")
                 _DtSurgn.Columns.Add("DSurCode")
                 _DtSurgn.Columns.Add("DSurType")
@@ -1006,8 +990,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
             Case "LoadIPDiagnosis"
                 ReloadOrder()
-                Dim rptDiagnosis As New Repeater()
-                rptDiagnosis = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
+                Dim rptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
                 ' Replaces the row's diagnosis list with those from the inpatient record,
                 ' discarding anything already listed.
                 Dim _DtDiagnosisIP As DataTable = New TheaterBLL().GetIPDiagnosis(txtpatientId.Value, hidOpnKey.Value, hiddocode.Value, hidVscslno.Value, Session("HoCode"))
@@ -1061,8 +1044,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
             Case "LoadOPDiagnosis"
                 ReloadOrder()
-                Dim rptDiagnosis As New Repeater()
-                rptDiagnosis = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
+                Dim rptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
                 ' Falls back to hidConDocode when hiddocode is blank or only spaces. Otherwise the
                 ' untrimmed hiddocode is passed.
                 Dim DocCode As String = If(hiddocode.Value.Trim.Length = 0, hidConDocode.Value, hiddocode.Value)
@@ -1109,8 +1091,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
             Case "AddEquipment"
                 Dim _DtEquipment As DataTable = New DataTable()
-                Dim rptEquipmentHead As Repeater = New Repeater()
-                rptEquipmentHead = DirectCast(e.Item.FindControl("rptEquipmentHead"), Repeater)
+                Dim rptEquipmentHead As Repeater = DirectCast(e.Item.FindControl("rptEquipmentHead"), Repeater)
                 _DtEquipment.Columns.Add("EQ_NAME")
                 _DtEquipment.Columns.Add("EQ_CODE")
                 _DtEquipment.Columns.Add("ItemSlno")

@@ -34,7 +34,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                 Dim dtAnaesthesiologist As New DataTable
 
-                Dim RptSurgens As New Repeater
+                Dim RptSurgens As Repeater
                 Dim divAnesthesiologists As HtmlGenericControl = DirectCast(e.Item.FindControl("divAnesthesiologists"), HtmlGenericControl)
                 Dim TxtAnsType As HtmlInputText = DirectCast(e.Item.FindControl("TxtAnsType"), HtmlInputText)
                 If Not IsNothing(divAnesthesiologists) Then
@@ -100,9 +100,8 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                 '''Repeated Sugeons
                 RptSurgens = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
-                Dim CmbWoundLevel As New DropDownList
+                Dim CmbWoundLevel As DropDownList = DirectCast(e.Item.FindControl("cmbWoundLevel"), DropDownList)
                 Dim dtWoundLevel As DataTable
-                CmbWoundLevel = DirectCast(e.Item.FindControl("cmbWoundLevel"), DropDownList)
                 ' The lookup lists are fetched again for every item, so n items cost n calls per
                 ' list.
                 dtWoundLevel = (New TheaterBLL).GetWoundLevels()
@@ -115,9 +114,8 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                 End If
 
-                Dim CmbPaymentType As New DropDownList
+                Dim CmbPaymentType As DropDownList = DirectCast(e.Item.FindControl("cmbPaymentType"), DropDownList)
                 Dim dtPaymentType As DataTable
-                CmbPaymentType = DirectCast(e.Item.FindControl("cmbPaymentType"), DropDownList)
                 dtPaymentType = (New TheaterBLL).GetSurgeryPaymentTypes()
 
                 If Not IsNothing(CmbPaymentType) Then
@@ -180,14 +178,12 @@ Partial Class Theatre_TheatreSurgeryRequest
 
 
                 ''''Anaesthesiologist
-                Dim RptAnsDoc As New Repeater
-                RptAnsDoc = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
+                Dim RptAnsDoc As Repeater = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
 
                 ''' Diagnosis 
                 Dim dtDiagnosislist As DataTable
 
-                Dim RptDiagnosis As New Repeater
-                RptDiagnosis = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
+                Dim RptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
 
                 If dtAnaesthesiologist.Columns.Count = 0 Then
                     dtAnaesthesiologist.Columns.Add("DAnsName")
@@ -442,10 +438,8 @@ Partial Class Theatre_TheatreSurgeryRequest
                         divOtherDetails.Visible = False
                     End If
                 End If
-                Dim cmbSurPosition As New DropDownList
-                Dim dtSurPosition As New DataTable
-                dtSurPosition = (New TheaterBLL).GetSurgeryPositions()
-                cmbSurPosition = DirectCast(e.Item.FindControl("cmbSurPosition"), DropDownList)
+                Dim cmbSurPosition As DropDownList = DirectCast(e.Item.FindControl("cmbSurPosition"), DropDownList)
+                Dim dtSurPosition As DataTable = (New TheaterBLL).GetSurgeryPositions()
                 If Not IsNothing(cmbSurPosition) Then
                     cmbSurPosition.DataSource = dtSurPosition
                     cmbSurPosition.DataTextField = "SSC_DESC"
@@ -479,11 +473,11 @@ Partial Class Theatre_TheatreSurgeryRequest
     ''' </summary>
     Protected Sub RptAddSurgery_ItemCreated(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.RepeaterItemEventArgs) Handles RptAddSurgery.ItemCreated
 
-        Dim rptseq As New Repeater
+        Dim rptseq As Repeater
 
-        Dim rptans As New Repeater
+        Dim rptans As Repeater
 
-        Dim rptdiag As New Repeater
+        Dim rptdiag As Repeater
 
         rptseq = DirectCast(e.Item.FindControl("RptSurgens"), Repeater)
 
@@ -506,8 +500,7 @@ Partial Class Theatre_TheatreSurgeryRequest
             AddHandler rptdiag.ItemCommand, AddressOf RptDiagnosis_ItemCommand
         End If
 
-        Dim rptEQ As New Repeater
-        rptEQ = DirectCast(e.Item.FindControl("rptEquipmentHead"), Repeater)
+        Dim rptEQ As Repeater = DirectCast(e.Item.FindControl("rptEquipmentHead"), Repeater)
 
         If Not rptEQ Is Nothing Then
             AddHandler rptEQ.ItemCommand, AddressOf rptEquipmentHead_ItemCommand
@@ -531,9 +524,8 @@ Partial Class Theatre_TheatreSurgeryRequest
 
         Dim dr As DataRow
 
-        Dim rptEQDetails As New Repeater
+        Dim rptEQDetails As Repeater = DirectCast(source, Repeater)
 
-        rptEQDetails = DirectCast(source, Repeater)
 
         dtEquipmentold.Columns.Add("EQ_NAME")
 
@@ -588,9 +580,8 @@ Partial Class Theatre_TheatreSurgeryRequest
 
         Dim dr As DataRow
 
-        Dim rptSurgeonDetails As New Repeater
+        Dim rptSurgeonDetails As Repeater = DirectCast(source, Repeater)
 
-        rptSurgeonDetails = DirectCast(source, Repeater)
 
         _DtSurgn.Columns.Add("DSurName")
         _DtSurgn.Columns.Add("DSurCode")
