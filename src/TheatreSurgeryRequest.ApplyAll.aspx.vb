@@ -31,13 +31,10 @@ Partial Class Theatre_TheatreSurgeryRequest
             Dim drndAns As DataRow
             Dim drndDiag As DataRow
             Dim drndSurgen As DataRow
-            Dim intApply, intMed As Integer
             Dim drSur, drAns, drDiag As DataTable
             Dim ChiefSurg As String
             Dim Anaes As String
 
-            intApply = 0
-            intMed = 0
 
             ' Columns are added by name only, so every column is String, and checkbox states are
             ' stored as "True" or "False".
@@ -226,7 +223,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                     End With
 
                     With dRepAns
-                        intMed = 0
                         For intAns = 0 To dRepAns.Items.Count - 1
                             drndAns = drAns.NewRow
                             drndAns("DAnsName") = CType(.Items(intAns).FindControl("lblAnesthetistname"), System.Web.UI.WebControls.Label).Text

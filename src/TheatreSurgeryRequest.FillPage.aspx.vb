@@ -216,12 +216,11 @@ Partial Public Class Theatre_TheatreSurgeryRequest
     End Sub
 
     ''' <summary>
-    ''' Fills the header for a patient. Without Ptno, the patient, IP number and admit date come
+    ''' Fills the header for a patient. Without Ptno, the patient and IP number come
     ''' from the query string. With Ptno, the IP number is the patient's current admission.
     ''' </summary>
     Private Sub LoadPatientInfo(Optional ByVal SurgeryDate As Object = Nothing, Optional ByVal Reqno As String = "", Optional ByVal Removed As String = "", Optional ByVal Ptno As String = "")
 
-        Dim AdmitDate As String
 
         Dim sPatientName As String
         Dim sPatientGender As String = ""
@@ -240,8 +239,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
         If Ptno = "" Then
             sPatientId = IIf(IsNothing(Request("Pt_No")) = True, "", Request("Pt_No"))
             sIPNumber = IIf(IsNothing(Request("IpNo")) = True, "", Request("IpNo"))
-            AdmitDate = IIf(IsNothing(Request("AdmitDate")) = True, "", Request("AdmitDate"))
-            Dim DoctorCode As String = IIf(IsNothing(Request("DoCode")) = True, "", Request("DoCode"))
         Else
             sPatientId = Ptno
             Dim iptNumber As String
@@ -359,9 +356,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
                 ' came from the query string.
                 hidFocus.Value = "#txtpatientId"
             End If
-            Dim genFn As New GenFunction()
-            Dim dtAdmitDate As New DateTime
-            Dim isIpAdmitDateTime As Boolean = False
 
             If IsNothing(sIPNumber) = False AndAlso sIPNumber.Length > 0 Then
                 dtPatientInfo = objInPatientBLL.GetPatientBedInfoById(sIPNumber, "")

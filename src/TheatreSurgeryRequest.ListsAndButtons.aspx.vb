@@ -12,7 +12,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
     ''' For the Surgeon Details and Anaesthetist
     ''' </summary>
     Private Sub RptAns_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.RepeaterCommandEventArgs)
-        Dim _genFun As New GenFunction
         Dim i As Integer
         Dim Ans As DataRow
         Dim p_RptAns As Repeater = source
@@ -76,8 +75,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
         End Select
     End Sub
     Private Sub RptSur_ItemDataBound(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.RepeaterItemEventArgs)
-        Dim p_RptSur = New Repeater
-        p_RptSur = sender
         If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
             ' The removed flag must hold a number, since an empty value makes CDbl throw. Removed
             ' surgeon rows stay in the data and are only hidden.
@@ -87,8 +84,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
         End If
     End Sub
     Private Sub RptAns_ItemDataBound(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.RepeaterItemEventArgs)
-        Dim p_RptAns = New Repeater
-        p_RptAns = sender
         If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
             ' Removed anaesthetist rows are hidden rather than dropped, so they are still posted
             ' back with their flag.
@@ -98,8 +93,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
         End If
     End Sub
     Private Sub RptDiagnosis_ItemDataBound(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.RepeaterItemEventArgs)
-        Dim p_RptDiagnosis = New Repeater
-        p_RptDiagnosis = sender
         If e.Item.ItemType = ListItemType.Item Or e.Item.ItemType = ListItemType.AlternatingItem Then
             ' Removed diagnosis rows are hidden rather than dropped. An empty flag makes CDbl
             ' throw.
@@ -110,11 +103,9 @@ Partial Public Class Theatre_TheatreSurgeryRequest
     End Sub
     Private Sub RptDiagnosis_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.RepeaterCommandEventArgs)
         Dim _DtDiagnosis As DataTable
-        Dim _genFun As New GenFunction
         Dim i As Integer
         Dim Diagnosis As DataRow
-        Dim p_RptDiagnosis = New Repeater
-        p_RptDiagnosis = source
+        Dim p_RptDiagnosis As Repeater = source
         _DtDiagnosis = New DataTable
         With _DtDiagnosis
             .Columns.Add("DiagnosisName")
@@ -125,7 +116,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
             .Columns.Add("Removed")
             .Columns.Add("ItemSlno")
         End With
-        Dim itemSlno As Integer = 0
         Select Case e.CommandName
             Case "DeleteDiagnosis"
                 With p_RptDiagnosis
@@ -170,7 +160,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
 
     End Sub
     Protected Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
-        Dim _genFunc As New GenFunction
         ' ReloadOrder runs before SaveSurgeryRequest, so it sees the state reloaded for the
         ' pending request.
         ReloadOrder()
@@ -217,46 +206,7 @@ Partial Public Class Theatre_TheatreSurgeryRequest
             Case "ViewRow"
                 Dim ReqNo = e.CommandArgument.ToString
                 Dim SurDate = CType(e.Item.FindControl("hidSurgeryDate"), HtmlInputHidden).Value
-                Dim SurName = e.CommandSource.Attributes("data-SurName").ToString
-                Dim SurCode = CType(e.Item.FindControl("hdnSurgeryCode"), HtmlInputHidden).Value
-                Dim SurTypeName = CType(e.Item.FindControl("hidSurgeryType"), HtmlInputHidden).Value
-                Dim SurTypeCode = CType(e.Item.FindControl("hdnSurgeryTypeCode"), HtmlInputHidden).Value
-                Dim DoctorName = CType(e.Item.FindControl("hdndocName"), HtmlInputHidden).Value
-                Dim DoctorCode = CType(e.Item.FindControl("hdnDoctorCode"), HtmlInputHidden).Value
-                Dim Priority = CType(e.Item.FindControl("hidPriority"), HtmlInputHidden).Value
-                Dim PrioritySlno = CType(e.Item.FindControl("hidPrioritySlno"), HtmlInputHidden).Value
-                Dim AnesthetistType = CType(e.Item.FindControl("hidAnsType"), HtmlInputHidden).Value
-                Dim AnesthetistCode = CType(e.Item.FindControl("hidAnsTypeCode"), HtmlInputHidden).Value
-                Dim Remarks = CType(e.Item.FindControl("hidRemarks"), HtmlInputHidden).Value
-                Dim WoundLevel = CType(e.Item.FindControl("hidWoundLevel"), HtmlInputHidden).Value
-                Dim PaymentType = CType(e.Item.FindControl("hidPaymentType"), HtmlInputHidden).Value
-                Dim Duration = CType(e.Item.FindControl("hidSurDuration"), HtmlInputHidden).Value
-                Dim OtherDiagnosis = CType(e.Item.FindControl("hidOtherDiagnosis"), HtmlInputHidden).Value
-                Dim cptcode = CType(e.Item.FindControl("hidCptcode"), HtmlInputHidden).Value
-                Dim SurgeryAliasName = CType(e.Item.FindControl("hidAliasName"), HtmlInputHidden).Value
-                Dim Reschedule = CType(e.Item.FindControl("hidReschedule"), HtmlInputHidden).Value
-                Dim Medical = CType(e.Item.FindControl("hidMedical"), HtmlInputHidden).Value
-                Dim Surgical = CType(e.Item.FindControl("hidSurgical"), HtmlInputHidden).Value
-                Dim Obs = CType(e.Item.FindControl("hidObs"), HtmlInputHidden).Value
-                Dim AdmsnOthers = CType(e.Item.FindControl("hidAdmsnOthers"), HtmlInputHidden).Value
-                Dim AdmsnOthersDetails = CType(e.Item.FindControl("hidAdmsnOthersDetails"), HtmlInputHidden).Value
                 Dim AccomodationType = CType(e.Item.FindControl("hidACCOMODATIONTYPE"), HtmlInputHidden).Value
-                Dim Site = CType(e.Item.FindControl("hidSite"), HtmlInputHidden).Value
-                Dim Side = CType(e.Item.FindControl("hidSide"), HtmlInputHidden).Value
-                Dim SurgicalAssistant = CType(e.Item.FindControl("hidSurgicalAssistant"), HtmlInputHidden).Value
-                Dim IsolationRoom = CType(e.Item.FindControl("hidIsolationRoom"), HtmlInputHidden).Value
-                Dim PreAnaesthesiaApp = CType(e.Item.FindControl("hidPreAnaesthesiaApp"), HtmlInputHidden).Value
-                Dim BloodRequired = CType(e.Item.FindControl("hidBloodRequired"), HtmlInputHidden).Value
-                Dim NoofUnits = CType(e.Item.FindControl("hidNoofUnits"), HtmlInputHidden).Value
-                Dim Type = CType(e.Item.FindControl("hidType"), HtmlInputHidden).Value
-                Dim BloodInvestigation = CType(e.Item.FindControl("hidBloodInvestigation"), HtmlInputHidden).Value
-                Dim SignificantMedical = CType(e.Item.FindControl("hidSignificantMedical"), HtmlInputHidden).Value
-                Dim SS_CODE = CType(e.Item.FindControl("hidSSCODE"), HtmlInputHidden).Value
-                Dim MedicatonYN = CType(e.Item.FindControl("hidStopmedicinedays"), HtmlInputHidden).Value
-                Dim BloodMedsType = CType(e.Item.FindControl("hidAnticoagmedication"), HtmlInputHidden).Value
-                Dim Medicine = CType(e.Item.FindControl("hidMedicines"), HtmlInputHidden).Value
-                Dim SurgeryFreeText = CType(e.Item.FindControl("hidSurgeryFreeText"), HtmlInputHidden).Value
-                Dim itemslno = e.CommandSource.Attributes("data-slno").ToString
                 _TheatreBLL = New TheaterBLL
                 ' Data is fetched again by request number rather than taken from the posted row.
                 ' The first row supplies the requesting doctor for the whole request.

@@ -31,7 +31,6 @@ Partial Class Theatre_TheatreSurgeryRequest
         Dim _DtTempDiag As DataTable
         Dim _DtrDiag As DataRow
         Dim iItemslno As Integer = 0
-        Dim iItemslnotemp As Integer = 0
         ' Columns of the surgery row table, used as RptAddSurgery's data source below. All are
         ' untyped, so values are held as strings.
         _DtTempSurgery.Columns.Add("SurgeryType")
@@ -499,7 +498,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                 Dim _TxtDSurName As HtmlInputText = DirectCast(e.Item.FindControl("txtDSurName"), HtmlInputText)
                 Dim _hidSurDocCode As HtmlInputHidden = DirectCast(e.Item.FindControl("hidSurDocCode"), HtmlInputHidden)
 
-                Dim ddllname As New DropDownList()
                 ' Removed doctors stay in _DtSurgn with Removed = "1", so a doctor removed earlier
                 ' still counts as already added.
                 If _DtSurgn.Select("DSurCode='" & _hidSurDocCode.Value & "'").Count = 0 Then

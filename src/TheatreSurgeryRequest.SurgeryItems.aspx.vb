@@ -149,7 +149,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                         DrSurgn("DSurType") = "CHEIFSURG"
                         DrSurgn("Removed") = 0
                         _DtSurgn.Rows.Add(DrSurgn)
-                        Dim dtsresult As DataTable = _DtSurgn.Select("", "ItemSlno ASC").CopyToDataTable
                         _DtSurgn.AcceptChanges()
                         ' ItemSlno was added without a type, so it is a String column and
                         ' "ItemSlno ASC" sorts as text: "10" comes before "2".
@@ -181,7 +180,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                 Dim RptAnsDoc As Repeater = DirectCast(e.Item.FindControl("RptAnsDoc"), Repeater)
 
                 ''' Diagnosis 
-                Dim dtDiagnosislist As DataTable
 
                 Dim RptDiagnosis As Repeater = DirectCast(e.Item.FindControl("RptDiagnosis"), Repeater)
 
@@ -263,7 +261,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                     ' RptAddSurgery filters on the same ReqNo.
                     Dim SrNo As String = _DtAllData.Rows(0)("ReqNo").ToString()
 
-                    Dim DV As DataView = New DataView(_DtAllData)
 
                     Dim dtDistinctManageCols As DataTable
 
@@ -533,7 +530,6 @@ Partial Class Theatre_TheatreSurgeryRequest
 
         dtEquipmentold.Columns.Add("ItemSlno")
 
-        Dim i As Integer = 0
 
         Select Case e.CommandName
             Case "DeleteEQItem"
@@ -576,7 +572,6 @@ Partial Class Theatre_TheatreSurgeryRequest
     ''' </summary>
     Public Sub RptSur_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs)
 
-        Dim obj As New GenFunction
 
         Dim dr As DataRow
 
@@ -589,7 +584,6 @@ Partial Class Theatre_TheatreSurgeryRequest
         _DtSurgn.Columns.Add("DSurType")
         _DtSurgn.Columns.Add("Removed")
 
-        Dim i As Integer = 0
 
         Dim Counter As Integer
 
