@@ -40,10 +40,10 @@ Partial Class Theatre_TheatreSurgeryRequest
                     End If
                     SurgeryRequdto.PreOperativeInstruct = CType(RptAddSurgery.Items(i).FindControl("txtPreOperative"), HtmlControls.HtmlTextArea).Value
                     SurgeryRequdto.Remarks = CType(RptAddSurgery.Items(i).FindControl("txtremarks"), HtmlControls.HtmlTextArea).Value
-                    SurgeryRequdto.IpNo = Div_IP_Number.InnerText.Trim.ToString
-                    SurgeryRequdto.PatientNo = txtpatientId.Value.Trim.ToString
-                    hdnLastSavePtNo.Value = txtpatientId.Value.Trim.ToString
-                    hdnLastSaveIpNo.Value = Div_IP_Number.InnerText.Trim.ToString
+                    SurgeryRequdto.IpNo = Div_IP_Number.InnerText.Trim
+                    SurgeryRequdto.PatientNo = txtpatientId.Value.Trim
+                    hdnLastSavePtNo.Value = txtpatientId.Value.Trim
+                    hdnLastSaveIpNo.Value = Div_IP_Number.InnerText.Trim
                     If SurgeryRequdto.IpNo.Trim.Length = 0 Then
                         SurgeryRequdto.PatType = "O"
                     Else
@@ -53,7 +53,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                     If Not IsNothing(Session("OutletCode")) Then
                         SurgeryRequdto.OuCode = Session("OutletCode").ToString()
                     ElseIf Not IsNothing(Request("ou_code")) AndAlso Request("ou_code").Length > 0 Then
-                        SurgeryRequdto.OuCode = Request("ou_code").Trim.ToString()
+                        SurgeryRequdto.OuCode = Request("ou_code").Trim
                     ElseIf hdnBdCode.Value <> "" Then
                         Dim bllTh As New TheaterBLL
                         Dim dtLoc As DataTable = bllTh.GetPatientOutlet(hdnBdCode.Value)
@@ -64,7 +64,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         SurgeryRequdto.OuCode = String.Empty
                     End If
                     If hiddocode.Value.Trim.Length > 0 Then
-                        SurgeryRequdto.ReqDocCode = hiddocode.Value.ToString
+                        SurgeryRequdto.ReqDocCode = hiddocode.Value
                     Else
                         SurgeryRequdto.ReqDocCode = hidConDocode.Value.Trim
                     End If

@@ -145,7 +145,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         Dim DrSurgn As DataRow = _DtSurgn.NewRow
                         DrSurgn("DSurName") = txtReq_Docname.Value
                         DrSurgn("DSurCode") = hiddocode.Value
-                        DrSurgn("ItemSlno") = 0 + 1
+                        DrSurgn("ItemSlno") = 1
                         DrSurgn("DSurType") = "CHEIFSURG"
                         DrSurgn("Removed") = 0
                         _DtSurgn.Rows.Add(DrSurgn)
@@ -200,7 +200,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                         Dim drItem As DataRow = dtAnaesthesiologist.NewRow
                         drItem("DAnsName") = TxtAnaesthesiologist.Value
                         drItem("DAnsCode") = hdnanasthCode.Value
-                        drItem("ItemSlno") = 0 + 1
+                        drItem("ItemSlno") = 1
                         drItem("DAnsType") = ""
                         drItem("Removed") = 0
                         dtAnaesthesiologist.Rows.Add(drItem)
@@ -271,7 +271,7 @@ Partial Class Theatre_TheatreSurgeryRequest
 
                             Dim dcols() As String = {"ReqNo", "DOC_NAME", "DO_CODE", "SRC_TYPE", "SRN_ORDER" _
                             , "SRC_RESOURCETYPE"}
-                            Dim DVManage = New DataView(CType(dt, DataTable))
+                            Dim DVManage = New DataView(dt)
 
                             ' ToTable(True, ...) keeps only distinct combinations of the doctor
                             ' columns, so rows that differ only in other columns collapse. For
@@ -369,7 +369,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                                 Dim dcolsdx() As String = {"ReqNo", "DiagnosisCode", "DiagnosisVersion", "DiagnosisType", "DiagnosisLevel",
                                                 "DiagnosisName"}
 
-                                Dim DVManagedx = New DataView(CType(dt, DataTable))
+                                Dim DVManagedx = New DataView(dt)
 
                                 Dim dtDistinctManageColsdx = DVManagedx.ToTable(True, dcolsdx)
 
