@@ -31,7 +31,7 @@ Partial Class Theatre_TheatreSurgeryRequest
             Dim drndAns As DataRow
             Dim drndDiag As DataRow
             Dim drndSurgen As DataRow
-            Dim drSur, drAns, drDiag As DataTable
+            Dim dtSur, dtAns, dtDiag As DataTable
             Dim ChiefSurg As String
             Dim Anaes As String
 
@@ -97,28 +97,28 @@ Partial Class Theatre_TheatreSurgeryRequest
                 ' n.
                 DT.Clear()
                 For intAll = 0 To RptAddSurgery.Items.Count - 1
-                    drSur = New DataTable
-                    drAns = New DataTable
-                    drDiag = New DataTable
-                    drSur.Columns.Add("DSurName")
-                    drSur.Columns.Add("DSurCode")
-                    drSur.Columns.Add("ItemSlno")
-                    drSur.Columns.Add("DSurType")
-                    drSur.Columns.Add("Removed")
+                    dtSur = New DataTable
+                    dtAns = New DataTable
+                    dtDiag = New DataTable
+                    dtSur.Columns.Add("DSurName")
+                    dtSur.Columns.Add("DSurCode")
+                    dtSur.Columns.Add("ItemSlno")
+                    dtSur.Columns.Add("DSurType")
+                    dtSur.Columns.Add("Removed")
 
-                    drAns.Columns.Add("DAnsName")
-                    drAns.Columns.Add("DAnsCode")
-                    drAns.Columns.Add("ItemSlno")
-                    drAns.Columns.Add("DAnsType")
-                    drAns.Columns.Add("Removed")
+                    dtAns.Columns.Add("DAnsName")
+                    dtAns.Columns.Add("DAnsCode")
+                    dtAns.Columns.Add("ItemSlno")
+                    dtAns.Columns.Add("DAnsType")
+                    dtAns.Columns.Add("Removed")
 
-                    drDiag.Columns.Add("DiagnosisName")
-                    drDiag.Columns.Add("DiagnosisCode")
-                    drDiag.Columns.Add("DiagnosisVersion")
-                    drDiag.Columns.Add("DiagnosisLevel")
-                    drDiag.Columns.Add("DiagnosisType")
-                    drDiag.Columns.Add("Removed")
-                    drDiag.Columns.Add("ItemSlno")
+                    dtDiag.Columns.Add("DiagnosisName")
+                    dtDiag.Columns.Add("DiagnosisCode")
+                    dtDiag.Columns.Add("DiagnosisVersion")
+                    dtDiag.Columns.Add("DiagnosisLevel")
+                    dtDiag.Columns.Add("DiagnosisType")
+                    dtDiag.Columns.Add("Removed")
+                    dtDiag.Columns.Add("ItemSlno")
 
                     drnd = DT.NewRow
 
@@ -190,7 +190,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                     With dRepSurgeon
                         _DtSurgn.Clear()
                         For intSur = 0 To dRepSurgeon.Items.Count - 1
-                            drndSurgen = drSur.NewRow
+                            drndSurgen = dtSur.NewRow
                             drndSurgen("DSurName") = CType(.Items(intSur).FindControl("lblSurgeonName"), System.Web.UI.WebControls.Label).Text
                             drndSurgen("DSurCode") = CType(.Items(intSur).FindControl("hidSDocCode"), HtmlControls.HtmlInputHidden).Value
                             drndSurgen("DSurType") = CType(.Items(intSur).FindControl("cmbSurDoctorType"), System.Web.UI.WebControls.DropDownList).SelectedValue
@@ -207,24 +207,24 @@ Partial Class Theatre_TheatreSurgeryRequest
                                 ChiefSurg += CType(.Items(intSur).FindControl("lblSurgeonName"), System.Web.UI.WebControls.Label).Text
                             End If
 
-                            drSur.Rows.Add(drndSurgen)
+                            dtSur.Rows.Add(drndSurgen)
                         Next
                         ' CopyToDataTable throws on an empty sequence, hence the count check, and
                         ' an empty repeater yields a table with no columns. ItemSlno is a string
                         ' column, so the sort is textual: "10" sorts before "2".
-                        drSur = If(drSur.Select("", "ItemSlno ASC").Count() > 0, _
-                            drSur.Select("", "ItemSlno ASC").CopyToDataTable(), _
+                        dtSur = If(dtSur.Select("", "ItemSlno ASC").Count() > 0, _
+                            dtSur.Select("", "ItemSlno ASC").CopyToDataTable(), _
                             New DataTable)
-                        drSur.AcceptChanges()
+                        dtSur.AcceptChanges()
                         ' One table is added per repeater row, so table n pairs with row n. The
                         ' lookups by intPrimIndex and intIns below rely on the set holding no
                         ' tables before this loop.
-                        _DtSurSet.Tables.Add(drSur)
+                        _DtSurSet.Tables.Add(dtSur)
                     End With
 
                     With dRepAns
                         For intAns = 0 To dRepAns.Items.Count - 1
-                            drndAns = drAns.NewRow
+                            drndAns = dtAns.NewRow
                             drndAns("DAnsName") = CType(.Items(intAns).FindControl("lblAnesthetistname"), System.Web.UI.WebControls.Label).Text
                             drndAns("DAnsCode") = CType(.Items(intAns).FindControl("hidAnDocCode"), HtmlControls.HtmlInputHidden).Value
                             drndAns("ItemSlno") = CType(.Items(intAns).FindControl("hidanItemSlno"), HtmlControls.HtmlInputHidden).Value
@@ -239,12 +239,12 @@ Partial Class Theatre_TheatreSurgeryRequest
                                 End If
                                 Anaes += CType(.Items(intAns).FindControl("lblAnesthetistname"), System.Web.UI.WebControls.Label).Text
                             End If
-                            drAns.Rows.Add(drndAns)
+                            dtAns.Rows.Add(drndAns)
                         Next
-                        drAns = If(drAns.Select("", "ItemSlno ASC").Count() > 0, _
-                            drAns.Select("", "ItemSlno ASC").CopyToDataTable(), _
+                        dtAns = If(dtAns.Select("", "ItemSlno ASC").Count() > 0, _
+                            dtAns.Select("", "ItemSlno ASC").CopyToDataTable(), _
                             New DataTable)
-                        _DtAnsSet.Tables.Add(drAns)
+                        _DtAnsSet.Tables.Add(dtAns)
                     End With
 
                     drnd("SurgeonName") = ChiefSurg
@@ -257,7 +257,7 @@ Partial Class Theatre_TheatreSurgeryRequest
                     With rptDiag
 
                         For intDiag = 0 To rptDiag.Items.Count - 1
-                            drndDiag = drDiag.NewRow
+                            drndDiag = dtDiag.NewRow
                             drndDiag("DiagnosisName") = CType(.Items(intDiag).FindControl("hiDiagName"), HtmlControls.HtmlInputHidden).Value
                             drndDiag("DiagnosisCode") = CType(.Items(intDiag).FindControl("hidDiagCode"), HtmlControls.HtmlInputHidden).Value
                             drndDiag("DiagnosisVersion") = CType(.Items(intDiag).FindControl("hidDiagVersion"), HtmlControls.HtmlInputHidden).Value
@@ -265,14 +265,14 @@ Partial Class Theatre_TheatreSurgeryRequest
                             drndDiag("DiagnosisType") = CType(.Items(intDiag).FindControl("cmbDiagType"), System.Web.UI.WebControls.DropDownList).SelectedValue
                             drndDiag("Removed") = CType(.Items(intDiag).FindControl("hidDiagRemoved"), HtmlControls.HtmlInputHidden).Value
                             drndDiag("ItemSlno") = CType(.Items(intDiag).FindControl("hidItemSlno"), HtmlControls.HtmlInputHidden).Value
-                            drDiag.Rows.Add(drndDiag)
+                            dtDiag.Rows.Add(drndDiag)
                         Next
 
                     End With
-                    drDiag = If(drDiag.Select("", "ItemSlno ASC").Count() > 0, _
-                        drDiag.Select("", "ItemSlno ASC").CopyToDataTable(), _
+                    dtDiag = If(dtDiag.Select("", "ItemSlno ASC").Count() > 0, _
+                        dtDiag.Select("", "ItemSlno ASC").CopyToDataTable(), _
                         New DataTable)
-                    _DtDiagSet.Tables.Add(drDiag)
+                    _DtDiagSet.Tables.Add(dtDiag)
 
                 Next
             End With

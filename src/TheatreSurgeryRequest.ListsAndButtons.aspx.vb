@@ -270,18 +270,18 @@ Partial Public Class Theatre_TheatreSurgeryRequest
         End Select
     End Sub
     Protected Sub btnsearch_Click(sender As Object, e As EventArgs) Handles btnsearch.Click
-        Dim burnPatientNo As String = txtpatientId.Value
+        Dim patientNo As String = txtpatientId.Value
 
-        If burnPatientNo.Trim.Length > 0 Then
+        If patientNo.Trim.Length > 0 Then
             Dim patientBll As New PatientBLL()
             ' The entered number is converted and written back, so later postbacks and lookups use
             ' the converted form.
-            burnPatientNo = patientBll.PatientNumberConvert(burnPatientNo)
-            txtpatientId.Value = burnPatientNo
+            patientNo = patientBll.PatientNumberConvert(patientNo)
+            txtpatientId.Value = patientNo
             CleanLabels()
             ' No surgery date or request number is passed, so the patient is loaded without a
             ' specific request.
-            LoadPatientInfo(Nothing, "", "", burnPatientNo)
+            LoadPatientInfo(Nothing, "", "", patientNo)
             txtpatientId.Visible = True
             imgsearch.Visible = True
             FillRepeater(Nothing)

@@ -119,8 +119,8 @@ Partial Class Theatre_TheatreSurgeryRequest
     <WebMethod()> _
     Public Shared Function PatientNumberConvert(ByVal value As String) As String
         Dim _domObj As New PatientBLL
-        Dim ipNumber As String = _domObj.PatientNumberConvert(value)
-        PatientNumberConvert = ipNumber
+        Dim patientNo As String = _domObj.PatientNumberConvert(value)
+        PatientNumberConvert = patientNo
     End Function
 
     Private Sub CleanLabels()
