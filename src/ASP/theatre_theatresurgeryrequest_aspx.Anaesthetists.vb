@@ -21,25 +21,25 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         Dim __parser As System.Web.UI.IParserAccessor = CType(ctrl, System.Web.UI.IParserAccessor)
 
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(72595, 850, True))
-        Dim ctrl81 As Global.System.Web.UI.HtmlControls.HtmlInputText = Me.__BuildControl__control58
-        __parser.AddParsedSubObject(ctrl81)
+        Dim __ctrl1 As Global.System.Web.UI.HtmlControls.HtmlInputText = Me.__BuildControl__control58
+        __parser.AddParsedSubObject(__ctrl1)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                    "))
-        Dim ctrl82 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control59
-        __parser.AddParsedSubObject(ctrl82)
+        Dim __ctrl2 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control59
+        __parser.AddParsedSubObject(__ctrl2)
 
         ' This closes the cell holding the text box and hidden code and opens the next one for the
         ' add button. The matching opening tags are in the resource segment at the top of the
         ' block.
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                </td>" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                <td>" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                    "))
-        Dim ctrl83 As Global.System.Web.UI.WebControls.Button = Me.__BuildControl__control60
-        __parser.AddParsedSubObject(ctrl83)
+        Dim __ctrl3 As Global.System.Web.UI.WebControls.Button = Me.__BuildControl__control60
+        __parser.AddParsedSubObject(__ctrl3)
 
         ' This segment runs from 73445 for 262, ending at 73707, where the anaesthesiologist item
         ' template's first segment begins.
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(73445, 262, True))
-        Dim ctrl84 As Global.System.Web.UI.WebControls.Repeater = Me.__BuildControl__control61
-        __parser.AddParsedSubObject(ctrl84)
+        Dim __ctrl4 As Global.System.Web.UI.WebControls.Repeater = Me.__BuildControl__control61
+        __parser.AddParsedSubObject(__ctrl4)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                    "))
 
@@ -507,36 +507,36 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         ' anaesthesiologists block's own markup starts. The opening tags matched by the closing
         ' </div></li> at the end of the item are inside these segments.
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(73707, 444, True))
-        Dim ctrl85 As Global.System.Web.UI.WebControls.Label = Me.__BuildControl__control87
-        __parser.AddParsedSubObject(ctrl85)
+        Dim __ctrl1 As Global.System.Web.UI.WebControls.Label = Me.__BuildControl__control87
+        __parser.AddParsedSubObject(__ctrl1)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                        "))
-        Dim ctrl86 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control88
-        __parser.AddParsedSubObject(ctrl86)
+        Dim __ctrl2 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control88
+        __parser.AddParsedSubObject(__ctrl2)
 
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(74151, 290, True))
-        Dim ctrl87 As Global.System.Web.UI.HtmlControls.HtmlInputText = Me.__BuildControl__control89
-        __parser.AddParsedSubObject(ctrl87)
+        Dim __ctrl3 As Global.System.Web.UI.HtmlControls.HtmlInputText = Me.__BuildControl__control89
+        __parser.AddParsedSubObject(__ctrl3)
 
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(74441, 291, True))
-        Dim ctrl88 As Global.System.Web.UI.WebControls.DropDownList = Me.__BuildControl__control90
-        __parser.AddParsedSubObject(ctrl88)
+        Dim __ctrl4 As Global.System.Web.UI.WebControls.DropDownList = Me.__BuildControl__control90
+        __parser.AddParsedSubObject(__ctrl4)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                        "))
-        Dim ctrl89 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control95
-        __parser.AddParsedSubObject(ctrl89)
+        Dim __ctrl5 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control95
+        __parser.AddParsedSubObject(__ctrl5)
 
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(74732, 286, True))
-        Dim ctrl90 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control96
-        __parser.AddParsedSubObject(ctrl90)
+        Dim __ctrl6 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control96
+        __parser.AddParsedSubObject(__ctrl6)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                        "))
-        Dim ctrl91 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control97
-        __parser.AddParsedSubObject(ctrl91)
+        Dim __ctrl7 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control97
+        __parser.AddParsedSubObject(__ctrl7)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                        "))
-        Dim ctrl92 As Global.System.Web.UI.WebControls.ImageButton = Me.__BuildControl__control98
-        __parser.AddParsedSubObject(ctrl92)
+        Dim __ctrl8 As Global.System.Web.UI.WebControls.ImageButton = Me.__BuildControl__control98
+        __parser.AddParsedSubObject(__ctrl8)
 
         ' This closes the div and li that the item's resource segment opened, so every row is one
         ' complete li.
@@ -602,20 +602,20 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         ' This segment follows the item template's: 75018 + 865 = 75883, the offset of the segment
         ' written just before RptAnsDoc.
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(75018, 865, True))
-        Dim ctrl101 As Global.System.Web.UI.HtmlControls.HtmlInputText = Me.__BuildControl__control81
-        __parser.AddParsedSubObject(ctrl101)
+        Dim __ctrl1 As Global.System.Web.UI.HtmlControls.HtmlInputText = Me.__BuildControl__control81
+        __parser.AddParsedSubObject(__ctrl1)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                    "))
-        Dim ctrl102 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control82
-        __parser.AddParsedSubObject(ctrl102)
+        Dim __ctrl2 As Global.System.Web.UI.HtmlControls.HtmlInputHidden = Me.__BuildControl__control82
+        __parser.AddParsedSubObject(__ctrl2)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                </td>" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                <td>" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                    "))
-        Dim ctrl103 As Global.System.Web.UI.WebControls.Button = Me.__BuildControl__control83
-        __parser.AddParsedSubObject(ctrl103)
+        Dim __ctrl3 As Global.System.Web.UI.WebControls.Button = Me.__BuildControl__control83
+        __parser.AddParsedSubObject(__ctrl3)
 
         __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(75883, 262, True))
-        Dim ctrl104 As Global.System.Web.UI.WebControls.Repeater = Me.__BuildControl__control84
-        __parser.AddParsedSubObject(ctrl104)
+        Dim __ctrl4 As Global.System.Web.UI.WebControls.Repeater = Me.__BuildControl__control84
+        __parser.AddParsedSubObject(__ctrl4)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                    "))
 
@@ -780,8 +780,8 @@ Partial Public Class theatre_theatresurgeryrequest_aspx
         Dim __parser As System.Web.UI.IParserAccessor = CType(ctrl, System.Web.UI.IParserAccessor)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                                "))
-        Dim ctrl105 As Global.System.Web.UI.WebControls.DropDownList = Me.__BuildControl__control105
-        __parser.AddParsedSubObject(ctrl105)
+        Dim __ctrl1 As Global.System.Web.UI.WebControls.DropDownList = Me.__BuildControl__control105
+        __parser.AddParsedSubObject(__ctrl1)
 
         __parser.AddParsedSubObject(New System.Web.UI.LiteralControl("" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "                                                            "))
 
