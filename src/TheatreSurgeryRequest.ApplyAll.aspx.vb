@@ -35,7 +35,6 @@ Partial Class Theatre_TheatreSurgeryRequest
             Dim ChiefSurg As String
             Dim Anaes As String
 
-
             ' Columns are added by name only, so every column is String, and checkbox states are
             ' stored as "True" or "False".
             DT.Columns.Add("SurgeryType")

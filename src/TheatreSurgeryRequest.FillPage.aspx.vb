@@ -221,7 +221,6 @@ Partial Public Class Theatre_TheatreSurgeryRequest
     ''' </summary>
     Private Sub LoadPatientInfo(Optional ByVal SurgeryDate As Object = Nothing, Optional ByVal Reqno As String = "", Optional ByVal Removed As String = "", Optional ByVal Ptno As String = "")
 
-
         Dim sPatientName As String
         Dim sPatientGender As String = ""
         Dim sBedNumber As String

@@ -261,7 +261,6 @@ Partial Class Theatre_TheatreSurgeryRequest
                     ' RptAddSurgery filters on the same ReqNo.
                     Dim SrNo As String = _DtAllData.Rows(0)("ReqNo").ToString()
 
-
                     Dim dtDistinctManageCols As DataTable
 
                     Dim dt As DataTable = DirectCast(ViewState("DataContent"), DataTable)
@@ -523,13 +522,11 @@ Partial Class Theatre_TheatreSurgeryRequest
 
         Dim rptEQDetails As Repeater = DirectCast(source, Repeater)
 
-
         dtEquipmentold.Columns.Add("EQ_NAME")
 
         dtEquipmentold.Columns.Add("EQ_CODE")
 
         dtEquipmentold.Columns.Add("ItemSlno")
-
 
         Select Case e.CommandName
             Case "DeleteEQItem"
@@ -572,18 +569,15 @@ Partial Class Theatre_TheatreSurgeryRequest
     ''' </summary>
     Public Sub RptSur_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs)
 
-
         Dim dr As DataRow
 
         Dim rptSurgeonDetails As Repeater = DirectCast(source, Repeater)
-
 
         _DtSurgn.Columns.Add("DSurName")
         _DtSurgn.Columns.Add("DSurCode")
         _DtSurgn.Columns.Add("ItemSlno")
         _DtSurgn.Columns.Add("DSurType")
         _DtSurgn.Columns.Add("Removed")
-
 
         Dim Counter As Integer
 
